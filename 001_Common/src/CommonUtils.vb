@@ -1031,7 +1031,7 @@ Public Class CommonUtils
     ''' <returns>処理結果 0:正常, 0以外:異常</returns>
     ''' <remarks></remarks>
     Public Shared Function P_FuncMsgDisp(ByVal strMsgCode As String _
-                                         , ByVal intButtons As Integer _
+                                         , Optional ByVal intButtons As Integer = 0 _
                                          , Optional ByVal strTitle As String = "") As Integer
         ' This returns the MsgBox result of the pressed button, or -1 when nothing is shown. Here
         ' the exception detail in errorContent is added to the message text.
@@ -1263,7 +1263,7 @@ ErrorOccured:
     ''' <remarks></remarks>
     Public Shared Function P_FuncMsgDisp_MessageSpecified(ByVal strOutputMsg As String _
                             , ByVal strMsgkbn As String _
-                            , ByVal intButtons As Integer _
+                            , Optional ByVal intButtons As Integer = vbOKCancel _
                             , Optional ByVal strTitle As String = "") As Integer
 
         Dim intRes As Integer 'メッセージボックスの結果
@@ -2268,7 +2268,7 @@ ErrorOccured:
     ''' </summary>
     ''' <param name="pSheetView">対象シート</param>
     ''' <remarks></remarks>
-    Public Shared Sub P_SubSetErrorColor(ByVal pSheetView As FarPoint.Win.Spread.SheetView, ByVal intRow As Integer, ByVal intCol As Integer, ByVal blnReadOnly As Boolean)
+    Public Shared Sub P_SubSetErrorColor(ByVal pSheetView As FarPoint.Win.Spread.SheetView, ByVal intRow As Integer, ByVal intCol As Integer, Optional ByVal blnReadOnly As Boolean = False)
         Try
             If blnReadOnly = True Then
                 pSheetView.Cells(intRow, intCol).BackColor = Color.FromArgb(209, 204, 0)

@@ -383,17 +383,9 @@ Partial Public Class CommonXMLFileIAA
 
 #Region "定数"
 
-    ''' <summary>定数、材料区分SQL文字</summary>
-    Private Const C_MATLST_SQL As String = "SELECT MATERIAL_APP_NAME_E     , MATERIAL_APP_NAME_J     , MATERIAL_APP_NAME_C     , CLASS_SYMBOL_E     , CLASS_SYMBOL_J     , CLASS_SYMBOL_C     , MATERIAL_ID     , CLASS_ID     , IEC_MATERIAL_ID  FROM M_MATERIAL_LIST "
 
-    ''' <summary>定数、物質情報SQL文字</summary>
-    Private Const C_SUBSTANCE_SQL As String = "SELECT CHEMICAL_CD        , SUBSTANCE_NAME_E        , SUBSTANCE_NAME_J        , SUBSTANCE_NAME_C     FROM M_SUBSTANCE "
 
-    ''' <summary>定数、使用区分SQL文字</summary>
-    Private Const C_USELIST_SQL As String = " SELECT REGULATION_ID       , USE_ID       , DESCRIPTION       , DISPLAY_STRING       , USE_NAME_E       , USE_NAME_J       , USE_NAME_C       , APP_TYPE     FROM M_USE_LIST "
 
-    ''' <summary>定数、規制情報SQL文字</summary>
-    Private Const C_REGULATION_SQL As String = " SELECT REGULATION_ID    , REGULATION_ABB    , REGULATION_VER FROM M_REGULATION "
 
 #End Region
 

@@ -7,10 +7,6 @@ Imports Common.CommonDataSet
 
 Partial Public Class CommonXMLFileIAA
 
-    Private Const C_USELIST_SQL As String = " SELECT REGULATION_ID       , USE_ID       , DESCRIPTION       , DISPLAY_STRING       , USE_NAME_E       , USE_NAME_J       , USE_NAME_C       , APP_TYPE     FROM M_USE_LIST "
-    Private Const C_REGULATION_SQL As String = " SELECT REGULATION_ID    , REGULATION_ABB    , REGULATION_VER FROM M_REGULATION "
-    Private Const C_CON_USEYN_SQL As String = " SELECT USE_ID    , YN_FALG    , AREA_ID    , NS_REPORT_ID FROM M_CONV_USE_YN "
-    Private Const C_CON_USE_SQL As String = " SELECT REGULATION_ID  , USE_ID  , JGP_USE FROM M_CONV_USE "
 
     ''' <summary>IEC62474のエリア情報を取得する</summary>
     ''' <remarks>取得結果を引数のDataTableにマージする</remarks>

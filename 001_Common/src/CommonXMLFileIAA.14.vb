@@ -640,44 +640,8 @@ Partial Public Class CommonXMLFileIAA
 
 #Region "固定値"
 
-    ''' <summary>
-    ''' Each master query has no WHERE clause. The whole table is loaded once per call, and lookups
-    ''' run through DataTable.Select.
-    ''' </summary>
-    Private Const C_SUBSTANCE_SQL As String = "SELECT CHEMICAL_CD " & _
-                                                "       , SUBSTANCE_NAME_E " & _
-                                                "       , SUBSTANCE_NAME_J " & _
-                                                "       , SUBSTANCE_NAME_C " & _
-                                                "    FROM M_SUBSTANCE "
-    Private Const C_SUBSTANCEGROUPNM_SQL As String = "SELECT USE_ID " & _
-                                                "       , GROUP_NAME_E " & _
-                                                "       , GROUP_NAME_J " & _
-                                                "       , GROUP_NAME_C " & _
-                                                "    FROM M_SUBSTANCEGROUP_NAME "
 
-    Private Const C_USELIST_SQL As String = " SELECT REGULATION_ID " & _
-                                                    "      , USE_ID " & _
-                                                    "      , DESCRIPTION " & _
-                                                    "      , DISPLAY_STRING " & _
-                                                    "      , USE_NAME_E " & _
-                                                    "      , USE_NAME_J " & _
-                                                    "      , USE_NAME_C " & _
-                                                    "      , APP_TYPE " & _
-                                                    "    FROM M_USE_LIST "
-    Private Const C_AREA_SQL As String = " SELECT AREA_ID " & _
-                                                    "     , NS_REPORT_ID " & _
-                                                    "     , REPORT_ID " & _
-                                                    "     , DENOMINATOR " & _
-                                                    "     , CHEMICAL_CD " & _
-                                                    "     , CHEMICAL_TYPE " & _
-                                                    "     , SORT_NO " & _
-                                                    "     , REPORTING_TRESHOLD_NAME_E " & _
-                                                    "FROM M_AREA_INFO "
 
-    Private Const C_REGULATION_SQL As String = " SELECT REGULATION_ID " & _
-                                                        "   , REGULATION_ABB " & _
-                                                        "   , REGULATION_VER " & _
-                                                        "FROM M_REGULATION "
 
 
 #End Region

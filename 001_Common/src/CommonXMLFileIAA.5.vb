@@ -9,11 +9,6 @@ Partial Public Class CommonXMLFileIAA
 
 #Region "定数宣言 "
     'DBバージョン情報取得SQL
-    Private Const C_VERSION_SQL As String = "SELECT VER_XSD " & _
-                                            "      , VER_SUBSTANCE_LIST" & _
-                                            "      , VER_TOOL" & _
-                                            "      , VER_ALL " & _
-                                            "  FROM M_VERSION"
 
     '   タグ
     Private Const C_TAB_SCHEMADATABASEVERSION As String = "schemaDatabaseVersion"        'schemaDatabaseVersion

@@ -6,11 +6,6 @@ Partial Public Class CommonXMLFileIAA
 #Region "定数定義"
 
     '情報照会用項目
-    Private Const C_VERSION_SQL As String = "SELECT VER_XSD " & _
-      "      , VER_SUBSTANCE_LIST" & _
-      "      , VER_TOOL" & _
-      "      , VER_ALL " & _
-      "  FROM M_VERSION"
 
 
 #End Region

@@ -2,56 +2,9 @@ Imports System.Xml
 
 Partial Public Class CommonXMLFileIAA
 
-    ''' <summary>
-    ''' SQL
-    ''' </summary>
-    Private Const C_SUBSTANCE_SQL As String = "SELECT CHEMICAL_CD " &
-                                              "       , SUBSTANCE_NAME_E " &
-                                              "       , SUBSTANCE_NAME_J " &
-                                              "       , SUBSTANCE_NAME_C " &
-                                              "    FROM M_SUBSTANCE "
-    ''' <summary>
-    ''' SQL
-    ''' </summary>
-    Private Const C_SUBSTANCEGROUPNM_SQL As String = "SELECT USE_ID " &
-                                                     "       , GROUP_NAME_E " &
-                                                     "       , GROUP_NAME_J " &
-                                                     "       , GROUP_NAME_C " &
-                                                     "    FROM M_SUBSTANCEGROUP_NAME "
-    ''' <summary>
-    ''' SQL
-    ''' </summary>
-    Private Const C_USELIST_SQL As String = " SELECT REGULATION_ID " &
-                                            "      , USE_ID " &
-                                            "      , DESCRIPTION " &
-                                            "      , DISPLAY_STRING " &
-                                            "      , USE_NAME_E " &
-                                            "      , USE_NAME_J " &
-                                            "      , USE_NAME_C " &
-                                            "      , APP_TYPE " &
-                                            "   FROM M_USE_LIST "
-    ''' <summary>
-    ''' SQL
-    ''' </summary>
-    Private Const C_AREA_SQL As String = " SELECT AREA_ID " &
-                                         "     , NS_REPORT_ID " &
-                                         "     , REPORT_ID " &
-                                         "     , DENOMINATOR " &
-                                         "     , CHEMICAL_CD " &
-                                         "     , CHEMICAL_TYPE " &
-                                         "     , SORT_NO " &
-                                         "     , REPORTING_TRESHOLD_NAME_E" &
-                                         "  FROM M_AREA_INFO "
-    ''' <summary>
-    ''' SQL
-    ''' </summary>
-    Private Const C_REGULATION_SQL As String = " SELECT REGULATION_ID   " &
-                                               "   , REGULATION_ABB   " &
-                                               "   , REGULATION_VER" &
-                                               " FROM M_REGULATION "
 
     ''' <param name="strXmlPath">IAAXMLTemplate_PJ.xml</param>
-    Public Shared Function funcblnSetRegulationInfo(
+    Public Overloads Shared Function funcblnSetRegulationInfo(
                                         ByVal strXmlPath As String,
                                         ByVal dtbRegulationData As CommonDataSet.RegulationDataTableDataTable,
                                         ByRef strErrMsg As String) As Boolean

@@ -101,11 +101,11 @@ Partial Public Class C_BasicInfo
                 '項目3.0 20190613 To Be No.NO.SCM3-84 start
                 If Not CommonXMLFileDORTELOR.funcblnGetBaseInfo(openFileDialogFilePath, struBaseInfo, strErrNo) Then
                     'CE00040
-                    If C_ERROR_CODE_CE00159.Equals(strErrNo) Then
+                    If C_MSGID_CE00159.Equals(strErrNo) Then
                         ' A CE00159 returned by the reader is shown as CE00040 instead. This
                         ' mapping is done only on the single-file path; the package loops show
                         ' strErrNo as returned.
-                        strErrNo = C_ERROR_CODE_CE00040
+                        strErrNo = C_MSGID_CE00040
                     End If
                     Call P_FuncMsgDisp(strErrNo, 0, "")
                     Exit Sub
@@ -114,8 +114,8 @@ Partial Public Class C_BasicInfo
 
                 If Not CommonXMLFileDORTELOR.funcblnGetPubAndConInfo(openFileDialogFilePath, struPublisherInfo, struConfirmerInfo, strErrNo) Then
                     'CE00040
-                    If C_ERROR_CODE_CE00159.Equals(strErrNo) Then
-                        strErrNo = C_ERROR_CODE_CE00040
+                    If C_MSGID_CE00159.Equals(strErrNo) Then
+                        strErrNo = C_MSGID_CE00040
                     End If
                     Call P_FuncMsgDisp(strErrNo, 0, "")
                     Exit Sub
@@ -123,8 +123,8 @@ Partial Public Class C_BasicInfo
                 'XMLの中で「お客様情報」を取る
                 If Not CommonXMLFileDORTELOR.funcblnGetClientInfo(openFileDialogFilePath, struClientInfo, strErrNo) Then
                     'CE00040
-                    If C_ERROR_CODE_CE00159.Equals(strErrNo) Then
-                        strErrNo = C_ERROR_CODE_CE00040
+                    If C_MSGID_CE00159.Equals(strErrNo) Then
+                        strErrNo = C_MSGID_CE00040
                     End If
                     Call P_FuncMsgDisp(strErrNo, 0, "")
                     Exit Sub
@@ -133,8 +133,8 @@ Partial Public Class C_BasicInfo
                 'XMLの中の「製品基本情報（group : ProuctBaseInfo）」を取る
                 If Not CommonXMLFileDORTELOR.funcblnGetProductInfo(openFileDialogFilePath, drProduct, strErrNo) Then
                     'CE00040
-                    If C_ERROR_CODE_CE00159.Equals(strErrNo) Then
-                        strErrNo = C_ERROR_CODE_CE00040
+                    If C_MSGID_CE00159.Equals(strErrNo) Then
+                        strErrNo = C_MSGID_CE00040
                     End If
                     Call P_FuncMsgDisp(strErrNo, 0, "")
                     Exit Sub
@@ -143,7 +143,7 @@ Partial Public Class C_BasicInfo
                 '項目3.0 20190426 To Be No.SCM3-67 start
                 If "0".Equals(strIniData) AndAlso "1".Equals(drProduct.取込XMLステータス) AndAlso Not CommonXMLFileDORTELOR.funcblnSchemaCheck(openFileDialogFilePath) Then
                     'CE00189
-                    Call P_FuncMsgDisp(C_ERROR_CODE_CE00189, 0, "")
+                    Call P_FuncMsgDisp(C_MSGID_CE00189, 0, "")
                     ' Reached only when strIniData is "0" and the file's import status is "1". In
                     ' any other case the schema is not validated.
                     Exit Sub
@@ -154,7 +154,7 @@ Partial Public Class C_BasicInfo
                 '項目3.0 20190506 To Be No.SCM3-75 start
                 If String.IsNullOrEmpty(struBaseInfo.ツールバージョンID) OrElse struBaseInfo.ツールバージョンID.Length < 12 OrElse Not struBaseInfo.ツールバージョンID.Substring(0, 12) = "chemSHERPA-C" Then
                     'CE00040
-                    Call P_FuncMsgDisp(C_ERROR_CODE_CE00040, 0, "")
+                    Call P_FuncMsgDisp(C_MSGID_CE00040, 0, "")
                     ' The length test runs before Substring, so a short ID cannot throw. For a
                     ' single file a bad tool version ID rejects the import, while in the package
                     ' loops the same test only adds warning CW00005 and marks column 14.
@@ -171,7 +171,7 @@ Partial Public Class C_BasicInfo
                 ' 統合情報のバージョンがシステムのバージョンより大きい場合
                 If funcVerChk(drProduct.統合バージョン, strVer) = 1 Then
                     'CE00042
-                    Call P_FuncMsgDisp(C_ERROR_CODE_CE00042, 0, "")
+                    Call P_FuncMsgDisp(C_MSGID_CE00042, 0, "")
                     Exit Sub
                 End If
                 'CS1-065 20201021 end
@@ -193,7 +193,7 @@ Partial Public Class C_BasicInfo
                 'CS1-065 20201021 start
                 If funcVerChk(drProduct.統合バージョン, strVer) = -1 AndAlso "1".Equals(drProduct.取込XMLステータス) Then
                     'CW00033
-                    Call P_SubSetMsg(Messages.MSG_CW00033, strFormName, 1.ToString, BasicSpread_Sheet.ColumnHeader.Cells(0, 14).Value, dtError)
+                    Call P_SubSetMsg(C_MSGID_CW00033, strFormName, 1.ToString, BasicSpread_Sheet.ColumnHeader.Cells(0, 14).Value, dtError)
                     '項目3.0 20190709 To Be No.No.SCM3-181 start
                     P_SubSetErrorColor(BasicSpread_Sheet, 0, 14, False)
                     '項目3.0 20190709 To Be No.No.SCM3-181 end
@@ -245,7 +245,7 @@ Partial Public Class C_BasicInfo
                     ' removed.
                     subUnCompressed(strFilePath, openFileDialogFilePath)
                 Catch ex As Exception
-                    Call P_FuncMsgDisp(C_ERROR_CODE_CE00040, 0, "")
+                    Call P_FuncMsgDisp(C_MSGID_CE00040, 0, "")
                     '一時フォルダ削除
                     comFileIo.funcBoolRemoveAll(strFilePath, True)
                     Exit Sub
@@ -253,7 +253,7 @@ Partial Public Class C_BasicInfo
                 'XMLファイルがない場合
                 If comFileIo.funcIntGetFilesCnt(strFilePath) = 0 OrElse Not comFileIo.funcBoolChkExtension(strFilePath, C_IEC) Then
                     'CE00040
-                    Call P_FuncMsgDisp(C_ERROR_CODE_CE00040, 0, "")
+                    Call P_FuncMsgDisp(C_MSGID_CE00040, 0, "")
                     ' Reached when the package holds no files or fails the .xml extension check.
                     comFileIo.funcBoolRemoveAll(strFilePath, False)
                     Exit Sub
@@ -280,7 +280,7 @@ Partial Public Class C_BasicInfo
                     '項目3.0 20190426 To Be No.SCM3-67 start
                     If "0".Equals(strIniData) AndAlso "1".Equals(drProduct.取込XMLステータス) AndAlso Not CommonXMLFileDORTELOR.funcblnSchemaCheck(fileName) Then
                         'CE00189
-                        Call P_FuncMsgDisp(C_ERROR_CODE_CE00189, 0, "")
+                        Call P_FuncMsgDisp(C_MSGID_CE00189, 0, "")
                         Exit Sub
                     End If
                     '項目3.0 20190426 To Be No.SCM3-67 end
@@ -293,7 +293,7 @@ Partial Public Class C_BasicInfo
                     ' 統合情報のバージョンがシステムのバージョンより大きい場合
                     If funcVerChk(drProduct.統合バージョン, strVer) = 1 Then
                         'CE00042
-                        Call P_FuncMsgDisp(C_ERROR_CODE_CE00042, 0, "")
+                        Call P_FuncMsgDisp(C_MSGID_CE00042, 0, "")
                         Exit Sub
                     End If
                     'CS1-065 20201021 end
@@ -386,7 +386,7 @@ Partial Public Class C_BasicInfo
                     'CS1-065 20201021 start
                     If funcVerChk(drProduct.統合バージョン, strVer) = -1 AndAlso "1".Equals(drProduct.取込XMLステータス) Then
                         'CW00033
-                        Call P_SubSetMsg(Messages.MSG_CW00033, strFormName, intCnt.ToString, BasicSpread_Sheet.ColumnHeader.Cells(0, 14).Value, dtError)
+                        Call P_SubSetMsg(C_MSGID_CW00033, strFormName, intCnt.ToString, BasicSpread_Sheet.ColumnHeader.Cells(0, 14).Value, dtError)
                         '項目3.0 20190709 To Be No.No.SCM3-181 start
                         P_SubSetErrorColor(BasicSpread_Sheet, intCnt - 1, 14, False)
                         '項目3.0 20190709 To Be No.No.SCM3-181 end
@@ -398,7 +398,7 @@ Partial Public Class C_BasicInfo
                     '項目3.0 20190506 To Be No.SCM3-75 start
                     If IsNothing(struBaseInfo.ツールバージョンID) OrElse struBaseInfo.ツールバージョンID.Length < 12 OrElse Not struBaseInfo.ツールバージョンID.Substring(0, 12) = "chemSHERPA-C" Then
                         'CW00005
-                        Call P_SubSetMsg(Messages.MSG_CW00005, strFormName, intCnt.ToString, BasicSpread_Sheet.ColumnHeader.Cells(0, 14).Value, dtError)
+                        Call P_SubSetMsg(C_MSGID_CW00005, strFormName, intCnt.ToString, BasicSpread_Sheet.ColumnHeader.Cells(0, 14).Value, dtError)
                         '項目3.0 20190709 To Be No.No.SCM3-181 start
                         P_SubSetErrorColor(BasicSpread_Sheet, intCnt - 1, 14, False)
                         '項目3.0 20190709 To Be No.No.SCM3-181 end
@@ -432,12 +432,12 @@ Partial Public Class C_BasicInfo
             End If
 
             '正常終了時には、ステータス行に「CI00007」を表示する
-            Call P_FuncMsgDisp(Messages.MSG_CI00007, 0, "")
+            Call P_FuncMsgDisp(C_MSGID_CI00007, 0, "")
         Catch ex As Exception
             Common.CommonLog.Loggers.Out().Error(ex.ToString())
             errorContent = ex
             '例外が発生した時の処理
-            Call P_FuncMsgDisp(Messages.C_ERROR_CODE_CE00159, 0, "")
+            Call P_FuncMsgDisp(C_MSGID_CE00159, 0, "")
         Finally
             '処理終了
             Call P_SubEnable(Me)
@@ -470,7 +470,7 @@ Partial Public Class C_BasicInfo
             Common.CommonLog.Loggers.Out().Error(ex.ToString)
             Common.CommonUtils.errorContent = ex
             '例外が発生した時の処理
-            Common.CommonUtils.P_FuncMsgDisp(Common.Messages.C_ERROR_CODE_CE00159, 0, "")
+            Common.CommonUtils.P_FuncMsgDisp(C_MSGID_CE00159, 0, "")
         Finally
             Common.CommonLog.Loggers.Out().Info("subMemVersionClick(Object, EventArgs) end")
         End Try
@@ -494,7 +494,7 @@ Partial Public Class C_BasicInfo
             Common.CommonLog.Loggers.Out().Error(ex.ToString)
             Common.CommonUtils.errorContent = ex
             '例外が発生した時の処理
-            Common.CommonUtils.P_FuncMsgDisp(Common.Messages.C_ERROR_CODE_CE00159, 0, "")
+            Common.CommonUtils.P_FuncMsgDisp(C_MSGID_CE00159, 0, "")
         Finally
             Common.CommonLog.Loggers.Out().Info("mem_SystemInfo_Click(Object, EventArgs) end")
         End Try
@@ -519,7 +519,7 @@ Partial Public Class C_BasicInfo
             Common.CommonLog.Loggers.Out().Error(ex.ToString())
             errorContent = ex
             '例外が発生した時の処理
-            Call P_FuncMsgDisp(Messages.C_ERROR_CODE_CE00159, 0, "")
+            Call P_FuncMsgDisp(C_MSGID_CE00159, 0, "")
         Finally
             Common.CommonLog.Loggers.Out().Info("subMem_End_Click(Object, EventArgs) end")
         End Try
@@ -543,7 +543,7 @@ Partial Public Class C_BasicInfo
             Dim strIec As String = String.Empty
             intNoDataExportedRowsCnt = funcNoDataExportedRowsCnt(strIec)
             If intNoDataExportedRowsCnt > 0 Then
-                If P_FuncMsgDisp(Messages.MSG_CW00028, strIec, "", "", 1, "").Equals(2) Then
+                If P_FuncMsgDisp(C_MSGID_CW00028, strIec, "", "", 1, "").Equals(2) Then
                     e.Cancel = True
                     Exit Sub
                 Else
@@ -559,7 +559,7 @@ Partial Public Class C_BasicInfo
         Catch ex As Exception
             errorContent = ex
             '例外が発生した時の処理
-            Call P_FuncMsgDisp(Messages.C_ERROR_CODE_CE00159, 0, "")
+            Call P_FuncMsgDisp(C_MSGID_CE00159, 0, "")
             Common.CommonLog.Loggers.Out().Error(ex.ToString())
         Finally
             Common.CommonLog.Loggers.Out().Info("CBasicInfoFormClosing(Object, EventArgs) end")
@@ -594,7 +594,7 @@ Partial Public Class C_BasicInfo
             Common.CommonLog.Loggers.Out().Error(ex.ToString)
             Common.CommonUtils.errorContent = ex
             '例外が発生した時の処理
-            Common.CommonUtils.P_FuncMsgDisp(Common.Messages.C_ERROR_CODE_CE00159, 0, "")
+            Common.CommonUtils.P_FuncMsgDisp(C_MSGID_CE00159, 0, "")
         Finally
             Common.CommonLog.Loggers.Out().Info("subMemPublishAuthorizerInfoClick(Object, EventArgs) end")
         End Try
@@ -623,7 +623,7 @@ Partial Public Class C_BasicInfo
             Common.CommonLog.Loggers.Out().Error(ex.ToString)
             Common.CommonUtils.errorContent = ex
             '例外が発生した時の処理
-            Common.CommonUtils.P_FuncMsgDisp(Common.Messages.C_ERROR_CODE_CE00159, 0, "")
+            Common.CommonUtils.P_FuncMsgDisp(C_MSGID_CE00159, 0, "")
         Finally
             Common.CommonLog.Loggers.Out().Info("subMem_ClientInfo_Click(Object, EventArgs) end")
         End Try
@@ -650,7 +650,7 @@ Partial Public Class C_BasicInfo
 
             ' The folder name holds only today's date, so every add on the same day uses the same
             ' folder. It is created and emptied before the file is chosen.
-            Dim dirName As String = P_strFunctionIdIAA01 & C_SYMBOL_UNDER_BAR & "Temp" & C_SYMBOL_UNDER_BAR & Now.Date.ToString(C_DATE_FORMAT)
+            Dim dirName As String = P_strFunctionIdIAA01 & C_LINE & "Temp" & C_LINE & Now.Date.ToString(C_DATE_FORMAT)
             Dim tempDirName As String = Path.Combine(P_strTempPath, dirName)
             comFileIo.funcBoolCreateFolder(tempDirName)
             comFileIo.funcBoolRemoveAll(tempDirName, False)
@@ -676,8 +676,8 @@ Partial Public Class C_BasicInfo
                 '項目3.0 20190613 To Be No.NO.SCM3-84 start
                 If Not CommonXMLFileDORTELOR.funcblnGetBaseInfo(openFileDialogFilePath, struBaseInfo, strErrNo) Then
                     'CE00040
-                    If C_ERROR_CODE_CE00159.Equals(strErrNo) Then
-                        strErrNo = C_ERROR_CODE_CE00040
+                    If C_MSGID_CE00159.Equals(strErrNo) Then
+                        strErrNo = C_MSGID_CE00040
                     End If
                     Call P_FuncMsgDisp(strErrNo, 0, "")
                     Exit Sub
@@ -701,7 +701,7 @@ Partial Public Class C_BasicInfo
                 '項目3.0 20190426 To Be No.SCM3-67 start
                 If "0".Equals(strIniData) AndAlso "1".Equals(drProduct.取込XMLステータス) AndAlso Not CommonXMLFileDORTELOR.funcblnSchemaCheck(openFileDialogFilePath) Then
                     'CE00189
-                    Call P_FuncMsgDisp(C_ERROR_CODE_CE00189, 0, "")
+                    Call P_FuncMsgDisp(C_MSGID_CE00189, 0, "")
                     Exit Sub
                 End If
                 '項目3.0 20190426 To Be No.SCM3-67 end
@@ -730,7 +730,7 @@ Partial Public Class C_BasicInfo
                 ' 統合情報のバージョンがシステムのバージョンより大きい場合
                 If funcVerChk(drProduct.統合バージョン, strVer) = 1 Then
                     'CE00042
-                    Call P_FuncMsgDisp(C_ERROR_CODE_CE00042, 0, "")
+                    Call P_FuncMsgDisp(C_MSGID_CE00042, 0, "")
                     ' The row is already filled and its file copied when this check runs, so
                     ' CE00042 leaves them in place. Here CW00033 is added for any -1 result,
                     ' without the import-status test used in subMemOpenNewSchemeClick.
@@ -739,7 +739,7 @@ Partial Public Class C_BasicInfo
                     Exit Sub
                 ElseIf funcVerChk(drProduct.統合バージョン, strVer) = -1 Then
                     'CW00033
-                    Call P_SubSetMsg(Messages.MSG_CW00033, strFormName, (intProductLastRowIndex + 2).ToString, BasicSpread_Sheet.ColumnHeader.Cells(0, 14).Value, dtError)
+                    Call P_SubSetMsg(C_MSGID_CW00033, strFormName, (intProductLastRowIndex + 2).ToString, BasicSpread_Sheet.ColumnHeader.Cells(0, 14).Value, dtError)
                     '項目3.0 20190709 To Be No.No.SCM3-181 start
                     P_SubSetErrorColor(BasicSpread_Sheet, intProductLastRowIndex + 1, 14, False)
                     '項目3.0 20190709 To Be No.No.SCM3-181 end
@@ -754,7 +754,7 @@ Partial Public Class C_BasicInfo
                 '項目3.0 20190507 To Be No.SCM3-89 start
                 If IsNothing(struBaseInfo.ツールバージョンID) OrElse struBaseInfo.ツールバージョンID.Length < 12 OrElse Not struBaseInfo.ツールバージョンID.Substring(0, 12) = "chemSHERPA-C" Then
                     'CW00005
-                    Call P_SubSetMsg(Messages.MSG_CW00005, strFormName, (intProductLastRowIndex + 2).ToString, BasicSpread_Sheet.ColumnHeader.Cells(0, 14).Value, dtError)
+                    Call P_SubSetMsg(C_MSGID_CW00005, strFormName, (intProductLastRowIndex + 2).ToString, BasicSpread_Sheet.ColumnHeader.Cells(0, 14).Value, dtError)
                     '項目3.0 20190709 To Be No.No.SCM3-181 start
                     P_SubSetErrorColor(BasicSpread_Sheet, intProductLastRowIndex + 1, 14, False)
                     '項目3.0 20190709 To Be No.No.SCM3-181 end
@@ -764,12 +764,12 @@ Partial Public Class C_BasicInfo
             Else
 
                 '項目3.0 20190603 To Be No.No.SCM3-196 start
-                Dim unZipdate As String = P_strFunctionIdIAA01 & C_SYMBOL_UNDER_BAR & "Temp" & C_SYMBOL_UNDER_BAR & Now.Date.ToString(C_DATE_FORMAT) & Path.GetExtension(openFileDialogFilePath)
+                Dim unZipdate As String = P_strFunctionIdIAA01 & C_LINE & "Temp" & C_LINE & Now.Date.ToString(C_DATE_FORMAT) & Path.GetExtension(openFileDialogFilePath)
                 comFileIo.funcCopyFile(openFileDialogFilePath, tempDirName & unZipdate)
                 Try
                     subUnCompressed(tempDirName, openFileDialogFilePath)
                 Catch ex As Exception
-                    Call P_FuncMsgDisp(C_ERROR_CODE_CE00040, 0, "")
+                    Call P_FuncMsgDisp(C_MSGID_CE00040, 0, "")
                     '一時フォルダ削除
                     comFileIo.funcBoolRemoveAll(tempDirName, True)
                     Exit Sub
@@ -780,7 +780,7 @@ Partial Public Class C_BasicInfo
                 'XMLファイルがない場合
                 If comFileIo.funcIntGetFilesCnt(tempDirName) = 0 OrElse Not comFileIo.funcBoolChkExtension(tempDirName, C_IEC) Then
                     'CE00040
-                    Call P_FuncMsgDisp(C_ERROR_CODE_CE00040, 0, "")
+                    Call P_FuncMsgDisp(C_MSGID_CE00040, 0, "")
                     '一時フォルダ削除
                     comFileIo.funcBoolRemoveAll(tempDirName, True)
                     Exit Sub
@@ -790,7 +790,7 @@ Partial Public Class C_BasicInfo
                 '選択.zipファイルの中のファイル数が上限を超える場合
                 If (intProductLastRowIndex + comFileIo.funcIntGetFilesCnt(tempDirName)) > 99 Then
                     'エラーメッセージ（CE00190）を表示する
-                    Call P_FuncMsgDisp(C_ERROR_CODE_CE00190, 0, "")
+                    Call P_FuncMsgDisp(C_MSGID_CE00190, 0, "")
                     '一時フォルダ削除
                     comFileIo.funcBoolRemoveAll(tempDirName, True)
                     ' The limit allows at most 100 rows in all. L is the last used row index, so
@@ -821,7 +821,7 @@ Partial Public Class C_BasicInfo
                     '項目3.0 20190426 To Be No.SCM3-67 start
                     If "0".Equals(strIniData) AndAlso "1".Equals(drProduct.取込XMLステータス) AndAlso Not CommonXMLFileDORTELOR.funcblnSchemaCheck(fileName) Then
                         'CE00189
-                        Call P_FuncMsgDisp(C_ERROR_CODE_CE00189, 0, "")
+                        Call P_FuncMsgDisp(C_MSGID_CE00189, 0, "")
                         Exit Sub
                     End If
                     '項目3.0 20190426 To Be No.SCM3-67 end
@@ -835,7 +835,7 @@ Partial Public Class C_BasicInfo
                     ' 統合情報のバージョンがシステムのバージョンより大きい場合
                     If funcVerChk(drProduct.統合バージョン, strVer) = 1 Then
                         'CE00042
-                        Call P_FuncMsgDisp(C_ERROR_CODE_CE00042, 0, "")
+                        Call P_FuncMsgDisp(C_MSGID_CE00042, 0, "")
                         Exit Sub
                     End If
                     'CS1-065 20201021 end
@@ -901,7 +901,7 @@ Partial Public Class C_BasicInfo
                     'CS1-065 20201021 start
                     If funcVerChk(drProduct.統合バージョン, strVer) = -1 Then
                         'CW00033
-                        Call P_SubSetMsg(Messages.MSG_CW00033, strFormName, intCnt.ToString, BasicSpread_Sheet.ColumnHeader.Cells(0, 14).Value, dtError)
+                        Call P_SubSetMsg(C_MSGID_CW00033, strFormName, intCnt.ToString, BasicSpread_Sheet.ColumnHeader.Cells(0, 14).Value, dtError)
                         '項目3.0 20190709 To Be No.No.SCM3-181 start
                         P_SubSetErrorColor(BasicSpread_Sheet, intCnt - 1, 14, False)
                         '項目3.0 20190709 To Be No.No.SCM3-181 end
@@ -912,7 +912,7 @@ Partial Public Class C_BasicInfo
                     '項目3.0 20190507 To Be No.SCM3-89 start
                     If IsNothing(struBaseInfo.ツールバージョンID) OrElse struBaseInfo.ツールバージョンID.Length < 12 OrElse Not struBaseInfo.ツールバージョンID.Substring(0, 12) = "chemSHERPA-C" Then
                         'CW00005
-                        Call P_SubSetMsg(Messages.MSG_CW00005, strFormName, intCnt.ToString, BasicSpread_Sheet.ColumnHeader.Cells(0, 14).Value, dtError)
+                        Call P_SubSetMsg(C_MSGID_CW00005, strFormName, intCnt.ToString, BasicSpread_Sheet.ColumnHeader.Cells(0, 14).Value, dtError)
                         '項目3.0 20190709 To Be No.No.SCM3-181 start
                         P_SubSetErrorColor(BasicSpread_Sheet, intCnt - 1, 14, False)
                         '項目3.0 20190709 To Be No.No.SCM3-181 end
@@ -947,12 +947,12 @@ Partial Public Class C_BasicInfo
 
             '正常終了時には、ステータス行に「CI00007」を表示する
 
-            Call P_FuncMsgDisp(Messages.MSG_CI00007, 0, "")
+            Call P_FuncMsgDisp(C_MSGID_CI00007, 0, "")
         Catch ex As Exception
             '例外が発生した時の処理
             Common.CommonLog.Loggers.Out().Error(ex.ToString())
             errorContent = ex
-            Call P_FuncMsgDisp(Messages.C_ERROR_CODE_CE00159, 0, "")
+            Call P_FuncMsgDisp(C_MSGID_CE00159, 0, "")
         Finally
             '処理終了
             Call P_SubEnable(Me)

@@ -605,7 +605,7 @@ Partial Public Class C_PublishAuthorizerInfo
     ''' <summary>
     ''' ロード
     ''' </summary>
-    Private Sub subLoad()
+    Private Sub subLoad() Handles MyBase.Load
         ' The start and end entries bracket the whole load. The Finally block writes the end entry
         ' even when an exception is caught.
         CommonLog.Loggers.Out().Info("subLoad() start")

@@ -68,8 +68,6 @@ Partial Public Class C_PublishAuthorizerInfo
 
 #End Region
 
-    Public Property P_txt_PublisherName_E As TextBox
-    Public Property P_txt_PublisherName_L As TextBox
     '住所情報の番地(英)データを入力する場合、改行されないようにする
     Private Sub txt_P_CitiesTownsVillages_E_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_P_CitiesTownsVillages_E.Validated
         'データの改行を削除する

@@ -1,0 +1,86 @@
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Common
+
+''' <summary>
+''' Test helper: starts the program as its own start does, behind the expiry check, on one UI thread
+''' that every test shares. The INI is loaded by the program's own first log call; only then is
+''' CommonUtils.P_strTiming set to C_BasicInfo's own C_TIMING, by reflection. Message boxes that the
+''' program opens are answered from Answers (OK when empty) and their texts kept in Shown.
+''' </summary>
+Public Module ProgramStart
+
+    Public ReadOnly Shown As New List(Of String)
+    Public ReadOnly Answers As New Queue(Of DialogResult)
+
+    Private uiThread As Thread
+    Private marshal As Control
+    Private started As Boolean
+
+    ''' <summary>Runs body on the UI thread and rethrows what it throws.</summary>
+    Public Sub OnUi(ByVal body As Action)
+        EnsureUiThread()
+        Dim failure As Exception = Nothing
+        marshal.Invoke(New MethodInvoker(Sub()
+                                             Try
+                                                 body()
+                                             Catch ex As Exception
+                                                 failure = ex
+                                             End Try
+                                         End Sub))
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>The main window, My.Forms.C_BasicInfo, loaded and shown (on the UI thread).</summary>
+    Public Function MainForm() As DORTELOR.C_BasicInfo
+        Dim frm As DORTELOR.C_BasicInfo = Nothing
+        OnUi(Sub()
+                 If Not started Then
+                     Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+                     CommonLog.Loggers.Out()
+                     CommonUtils.P_strTiming = CStr(GetType(DORTELOR.C_BasicInfo).GetField("C_TIMING", BindingFlags.NonPublic Or BindingFlags.Static).GetRawConstantValue())
+                     started = True
+                 End If
+                 frm = CType(DefaultInstance("C_BasicInfo"), DORTELOR.C_BasicInfo)
+                 If Not frm.Visible Then frm.Show()
+                 Application.DoEvents()
+             End Sub)
+        Return frm
+    End Function
+
+    ''' <summary>The program's default instance of a form (My.Forms), as the callers that name the class reach it.</summary>
+    Public Function DefaultInstance(ByVal formName As String) As Form
+        Dim myProject As Type = GetType(DORTELOR.C_BasicInfo).Assembly.GetType("DORTELOR.My.MyProject")
+        Dim forms As Object = myProject.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing, Nothing)
+        Return CType(forms.GetType().GetProperty(formName).GetValue(forms, Nothing), Form)
+    End Function
+
+    Private Sub EnsureUiThread()
+        If marshal IsNot Nothing Then Return
+        Dim ready As New ManualResetEvent(False)
+        uiThread = New Thread(Sub()
+                                  marshal = New Control()
+                                  marshal.CreateControl()
+                                  Dim h As IntPtr = marshal.Handle
+                                  Dim answerer As New System.Windows.Forms.Timer With {.Interval = 150}
+                                  AddHandler answerer.Tick, AddressOf AnswerMessageBoxes
+                                  answerer.Start()
+                                  ready.Set()
+                                  Application.Run()
+                              End Sub)
+        uiThread.IsBackground = True
+        uiThread.SetApartmentState(ApartmentState.STA)
+        uiThread.Start()
+        ready.WaitOne()
+    End Sub
+
+    Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().Name <> "MessageBoxForm" Then Continue For
+            Dim textField As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Shown.Add(If(textField Is Nothing, f.Text, CStr(textField.GetValue(f))))
+            f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+        Next
+    End Sub
+End Module
