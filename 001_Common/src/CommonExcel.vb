@@ -275,7 +275,7 @@ Public Class CommonExcel
 
   Private Sub subClear()
     If wsSheet IsNot Nothing Then
-      Marshal.ReleaseComObject(wsSheet)
+      If Marshal.IsComObject(wsSheet) Then Marshal.ReleaseComObject(wsSheet)
       wsSheet = Nothing
     End If
 
@@ -283,13 +283,13 @@ Public Class CommonExcel
       ' Close(True) saves pending changes before the workbook is released. The sheet is released
       ' first, then the workbook, then the Excel process.
       wbXlsbook.Close(True)
-      Marshal.ReleaseComObject(wbXlsbook)
+      If Marshal.IsComObject(wbXlsbook) Then Marshal.ReleaseComObject(wbXlsbook)
       wbXlsbook = Nothing
     End If
 
     If appXls IsNot Nothing Then
       appXls.Quit()
-      Marshal.ReleaseComObject(appXls)
+      If Marshal.IsComObject(appXls) Then Marshal.ReleaseComObject(appXls)
       appXls = Nothing
     End If
 

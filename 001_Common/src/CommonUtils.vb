@@ -231,12 +231,12 @@ Public Class CommonUtils
     ''' <returns>0:リード失敗 0&lt;:リード成功</returns>
     ''' <remarks></remarks>
     Public Declare Auto Function funcGetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringW" _
-                                       (ByVal lpApplicationName As String, _
-                                        ByVal lpKeyName As String, _
-                                        ByVal lpDefault As String, _
+                                       (<System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPTStr)> ByVal lpApplicationName As String, _
+                                        <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPTStr)> ByVal lpKeyName As String, _
+                                        <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPTStr)> ByVal lpDefault As String, _
                                         ByVal lpReturnedString As String, _
                                         ByVal nSize As Integer, _
-                                        ByVal lpFileName As String) _
+                                        <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPTStr)> ByVal lpFileName As String) _
                                        As Integer
 
     ''' <summary>
@@ -249,10 +249,10 @@ Public Class CommonUtils
     ''' <returns>0:保護失敗 0&lt;:保護成功</returns>
     ''' <remarks></remarks>
     Public Declare Auto Function funcWritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringW" _
-                                       (ByVal section As String, _
-                                        ByVal entry As String, _
-                                        ByVal buf As String, _
-                                        ByVal ininm As String) _
+                                       (<System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPTStr)> ByVal section As String, _
+                                        <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPTStr)> ByVal entry As String, _
+                                        <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPTStr)> ByVal buf As String, _
+                                        <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPTStr)> ByVal ininm As String) _
                                        As Long
 
     ''' <summary>
