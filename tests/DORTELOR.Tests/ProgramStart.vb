@@ -7,12 +7,14 @@ Imports Common
 ''' Test helper: starts the program as its own start does, behind the expiry check, on one UI thread
 ''' that every test shares. The INI is loaded by the program's own first log call; only then is
 ''' CommonUtils.P_strTiming set to C_BasicInfo's own C_TIMING, by reflection. Message boxes that the
-''' program opens are answered from Answers (OK when empty) and their texts kept in Shown.
+''' program opens are answered from Answers (OK when empty) and their texts kept in Shown; file
+''' dialogs are answered with the next path of FileAnswers (cancelled when it is empty).
 ''' </summary>
 Public Module ProgramStart
 
     Public ReadOnly Shown As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
+    Public ReadOnly FileAnswers As New Queue(Of String)
 
     Private uiThread As Thread
     Private marshal As Control
@@ -77,10 +79,23 @@ Public Module ProgramStart
 
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().Name = "DialogForm" Then AnswerFileDialog(f)
             If f.GetType().Name <> "MessageBoxForm" Then Continue For
             Dim textField As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Shown.Add(If(textField Is Nothing, f.Text, CStr(textField.GetValue(f))))
             f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
         Next
+    End Sub
+
+    Private Sub AnswerFileDialog(ByVal f As Form)
+        Const flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim dlg As Object = f.GetType().GetField("owner", flags).GetValue(f)
+        If Not TypeOf dlg Is FileDialog Then Return
+        If FileAnswers.Count = 0 Then
+            f.DialogResult = DialogResult.Cancel
+            Return
+        End If
+        CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dlg), ComboBox).Text = FileAnswers.Dequeue()
+        GetType(FileDialog).GetMethod("OnClickOpenSaveButton", flags).Invoke(dlg, New Object() {Nothing, EventArgs.Empty})
     End Sub
 End Module
