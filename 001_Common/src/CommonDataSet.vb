@@ -689,7 +689,7 @@ Partial Public Class CommonDataSet
 
         Public Sub New()
             MyBase.New("RegulationDataTable")
-            AddColumns(GetType(String), Nothing,
+            AddColumns(GetType(String), String.Empty,
                        "規制エリアID", "規制新スキーム報告ID", "IEC報告ID", "物質コード種別", "規制CAS番号", "規制物質",
                        "閾値分母", "分母", "規制含有判定", "規制含有率", "規制含有量", "単位", "規制用途コード",
                        "規制使用用途", "規制使用部位", "規制コメント")
@@ -871,7 +871,7 @@ Partial Public Class CommonDataSet
 
         Public Sub New()
             MyBase.New("ProductDataTable")
-            AddColumns(GetType(String), Nothing,
+            AddColumns(GetType(String), String.Empty,
                        "製品名依頼者情報", "製品品番依頼者情報", "製品名", "製品品番", "メーカ名", "シリーズ品名",
                        "発行日", "改訂日", "改訂履歴", "報告単位", "質量", "質量単位", "エリア", "含有判定", "コメント",
                        "取込XMLステータス", "規制情報入力状況", "規制情報確定日時", "成分情報入力状況", "成分情報確定日時",

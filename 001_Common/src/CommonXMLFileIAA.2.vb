@@ -451,10 +451,10 @@ Partial Public Class CommonXMLFileIAA
                     drProDataRow.質量 = xmlNodeList2(0).FirstChild.NextSibling.InnerText
                     ' No prefix attribute means grams. Prefix "k" gives kg and "m" gives mg. Any
                     ' other prefix leaves 質量単位 unset while 質量 is still filled.
-                    If xmlNodeList2(0).FirstChild.NextSibling.Attributes.Item(C_PREFIX) Is Nothing Then
+                    If xmlNodeList2(0).FirstChild.NextSibling.Attributes(C_PREFIX) Is Nothing Then
                         drProDataRow.質量単位 = "g"
                     Else
-                        strMassUnit = xmlNodeList2(0).FirstChild.NextSibling.Attributes.Item(C_PREFIX).InnerText
+                        strMassUnit = xmlNodeList2(0).FirstChild.NextSibling.Attributes(C_PREFIX).InnerText
                         Select Case strMassUnit
                             Case "k"
                                 drProDataRow.質量単位 = C_MASSUNIT_KG

@@ -47,14 +47,14 @@ Partial Public Class CommonXMLFileIAA
             mainNode = nodeMain(0)
             ' Main must carry an xmlns attribute. If it is missing, Item returns Nothing, reading
             ' Value throws, and the method returns False before anything is changed.
-            strXmlns = nodeMain(0).Attributes.Item(C_TAB_XMLNS).Value
+            strXmlns = nodeMain(0).Attributes(C_TAB_XMLNS).Value
 
             'ProductのElement取得
             nodeQueryList = elmRoot.GetElementsByTagName(C_TAB_QUERYLIST)
             ' The list is live, but the loop only replaces Query children inside each QueryList.
             ' The set of QueryList elements being iterated does not change.
             For Each elmQueryList In nodeQueryList
-                strIdentity = elmQueryList.Attributes.Item(C_TAB_IDENTITY).Value
+                strIdentity = elmQueryList.Attributes(C_TAB_IDENTITY).Value
                 ' Identities are compared case-sensitively. QueryList entries whose identity is
                 ' not listed here keep their existing content.
                 Select Case strIdentity
@@ -201,7 +201,7 @@ Partial Public Class CommonXMLFileIAA
             ' mainNode and nodeMain(0) are the first Main element, which is read here for its
             ' xmlns declaration.
             mainNode = nodeMain(0)
-            strXmlns = nodeMain(0).Attributes.Item(C_TAB_XMLNS).Value
+            strXmlns = nodeMain(0).Attributes(C_TAB_XMLNS).Value
 
             '製品情報格納データテーブル（Product）の取得
             nodeProduct = docXml.GetElementsByTagName(C_TAB_PRODUCT)
@@ -212,7 +212,7 @@ Partial Public Class CommonXMLFileIAA
             ' Each Query here is replaced only when drProductData is present. The loop itself runs
             ' regardless.
             For Each elmQueryList In nodeQueryList
-                strIdentity = elmQueryList.Attributes.Item(C_TAB_IDENTITY).Value
+                strIdentity = elmQueryList.Attributes(C_TAB_IDENTITY).Value
                 Select Case strIdentity
                     Case C_TAB_ALLVERSION
                         ' When no product row is given, every product entry keeps whatever Query
