@@ -192,15 +192,14 @@ Public Class CommonLibraryTests
         Assert.False(IAA.funcblnAISConvert(Path.ChangeExtension(file, ".txt"), pb, p, errs, msg)) : Assert.Equal("AE10008", msg)
     End Sub
 
-    ''' <summary>A JGPSSI file: tab-separated records; two products, the first with a 600/700 use of lead.</summary>
+    ''' <summary>A JGPSSI file: tab-separated records; two products, the first with a use (600) of lead (group A01).</summary>
     Private Shared Function Jgp(ByVal version As String) As String
         Return t("100", "0", version, "REF-9", "2019/06/01", "", "", "", "2019/06/02") &
                t("110", "Dept", "Carl", "03-1", "", "c@x", "", "", "", "Maker Co", "Tokyo", "Sales", "Pete", "03-2", "", "p@x", "", "", "", "Client Co", "111", "222", "pc", "cc") &
                t("120", "Bu", "Karl", "Maker L", "Tokyo L", "Sales L", "Pete L", "Client L", "pc L", "cc L") &
                t("200", "C-1", "Client relay", "", "", "", "Maker Co", "RL-1", "", "", "", "piece", "2", "", "", "", "", "", "", "", "", "1", "2019/06/03") &
                t("300", "A01", "", "10") &
-               t("600", "U001", "-", "-", "", "50") &
-               t("700", "7439-92-1", "10", "solder", "pin") &
+               t("600", "U001", "solder", "pin", "", "50") &
                t("200", "C-2", "Client switch", "", "", "", "Maker Co", "SW-2", "", "", "", "piece", "4", "", "", "", "", "", "", "", "", "1", "2019/06/03")
     End Function
 
@@ -224,6 +223,8 @@ Public Class CommonLibraryTests
         Assert.Equal(Path.Combine(dir, "Work", "Article_RL-1_001.xml"), products(0).XMLパス)
         Dim reg As New CommonDataSet.RegulationDataTableDataTable()
         Assert.True(IAA.funcblnGetRegulationInfo(products(0).XMLパス, reg, msg), msg)
+        Dim lead = CType(reg.Select("規制CAS番号 = 'G0001'")(0), CommonDataSet.RegulationDataTableRow)
+        Assert.Equal("50", lead.規制含有率) : Assert.Equal("solder", lead.規制使用用途) : Assert.Equal("EU RoHS-6(a)", lead.規制用途コード)
         ' broken inputs: version, extension
         System.IO.File.WriteAllText(file, Jgp("3.00"))
         Assert.False(IAA.funcblnJGPSSIConvert(file, c, pb, products, errs, msg)) : Assert.Equal("AE10011", msg)
