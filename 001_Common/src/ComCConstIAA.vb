@@ -6,7 +6,8 @@ Option Strict On
 ''' strInvalidChars) are writable and read at run time, so an assignment anywhere changes them for
 ''' the whole process. C_SAVE_PATH is read from the Desktop folder once, when the class is first
 ''' initialised. strInvalidChars is also built once: the Regex.Replace puts a backslash before every
-''' listed character, and the result is wrapped in [ ], giving a class that matches any one of them.
+''' listed character except '_' (a word character, which takes none), and the result is wrapped in
+''' [ ], giving a class that matches any one of them.
 ''' The listed ';' and '%' appear twice, which changes nothing inside a class.
 ''' </summary>
 Public Class ComCConstIAA
@@ -899,7 +900,7 @@ Public Class ComCConstIAA
 
     '検体区別名称に入力不可の文字列
     Public Shared strInvalidChars As String = "[" + System.Text.RegularExpressions.Regex.Replace(
-        """;&^%$#!%()=~|\-`[{;+:*]},<.>/?_'", ".", "\$&") + "]"
+        """;&^%$#!%()=~|\-`[{;+:*]},<.>/?_'", "\W", "\$&") + "]"
 
     '２０１９年 採番呼び日付を短累数字文字形式へ変換する為、種別の定義を行う
     Public Enum enmDateType

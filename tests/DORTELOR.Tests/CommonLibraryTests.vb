@@ -88,7 +88,7 @@ Public Class CommonLibraryTests
         Dim file = Path.Combine(dir, "u.xml")
         Dim msg As String = ""
         Assert.True(IAA.funcblnWriteXml(file, New IAA.struBaseInfo, New IAA.struClientInfo, New IAA.struConfirmerInfo,
-                                        New IAA.struPublisherInfo, New CommonDataSet.ProductDataTableDataTable().NewProductDataTableRow(),
+                                        New IAA.struPublisherInfo, Product(),
                                         Nothing, New CommonDataSet.RegulationDataTableDataTable(), msg), msg)
         Return file
     End Function
@@ -100,7 +100,7 @@ Public Class CommonLibraryTests
         Dim c As New IAA.struClientInfo : c.subNew() : c.依頼者情報入力フラグ = "1" : c.会社名英 = "Client Co" : c.依頼者名英 = "Cid"
         Dim pb As New IAA.struPublisherInfo : pb.subNew() : pb.会社名英 = "ACME" : pb.発行者英 = "Bob"
         Dim cf As New IAA.struConfirmerInfo : cf.subNew() : cf.承認者名英 = "Ann"
-        Dim p = Product() : p.統合バージョン = "2.00.00"
+        Dim p = Product() : p.統合バージョン = "2.00.00" : p.製品名 = "Bracket 2"
         Assert.True(IAA.funcblnSetBaseInfo(file, msg), msg)
         Assert.True(IAA.funcblnSetClientInfo(file, New IAA.struBaseInfo, c, pb, msg), msg)
         Assert.True(IAA.funcblnSetConfirmerInfo(file, pb, cf, msg), msg)
@@ -115,7 +115,7 @@ Public Class CommonLibraryTests
         Assert.Equal("1", b2.依頼者情報入力フラグ) : Assert.Equal("X6.01", b2.スキーマバージョン)
         Assert.Equal("Client Co", c2.会社名英) : Assert.Equal("Cid", c2.依頼者名英)
         Assert.Equal("ACME", pb2.会社名英) : Assert.Equal("Bob", pb2.発行者英) : Assert.Equal("Ann", cf2.承認者名英)
-        Assert.Equal("Bracket", p2.製品名) : Assert.Equal("12.5", p2.質量) : Assert.Equal("2.00.00", p2.統合バージョン)
+        Assert.Equal("Bracket 2", p2.製品名) : Assert.Equal("12.5", p2.質量) : Assert.Equal("2.00.00", p2.統合バージョン)
         ' a file that is not a declaration: AE00198
         Dim bad = Path.Combine(Path.GetDirectoryName(file), "bad.xml")
         System.IO.File.WriteAllText(bad, "<x/>")
@@ -229,6 +229,111 @@ Public Class CommonLibraryTests
         System.IO.File.WriteAllText(file, Jgp("3.00"))
         Assert.False(IAA.funcblnJGPSSIConvert(file, c, pb, products, errs, msg)) : Assert.Equal("AE10011", msg)
         Assert.False(IAA.funcblnJGPSSIConvert(Path.ChangeExtension(file, ".txt"), c, pb, products, errs, msg)) : Assert.Equal("AE10009", msg)
+    End Sub
+
+    <Fact>
+    Public Sub ArticleXmlSchemaCheckFailsOnAnyViolation()
+        Dim file = WriteBlank(NewFolder())
+        Assert.True(IAA.funcblnSchemaCheck(file))
+        Dim doc As New XmlDocument()
+        doc.Load(file)
+        CType(doc.GetElementsByTagName("Mass")(0), XmlElement).SetAttribute("mass", "heavy")
+        doc.Save(file)
+        Assert.False(IAA.funcblnSchemaCheck(file))
+        doc.Load(WriteBlank(Path.GetDirectoryName(file)))
+        doc.DocumentElement.AppendChild(doc.CreateElement("Note", doc.DocumentElement.NamespaceURI))
+        doc.Save(file)
+        Assert.False(IAA.funcblnSchemaCheck(file))
+        Assert.False(IAA.funcblnSchemaCheck(file & ".missing"))
+    End Sub
+
+    <Fact>
+    Public Sub ChemicalXmlSubstancesAppended()
+        Dim file = Path.Combine(NewFolder(), "c.xml")
+        Dim p = New CommonDataSet.C_ProductDataTableDataTable().NewC_ProductDataTableRow()
+        p.製品名 = "Relay" : p.製品品番 = "RL-1"
+        Dim msg As String = ""
+        Assert.True(CommonXMLFileDORTELOR.funcblnWriteXml(file, New CommonXMLFileDORTELOR.struBaseInfo, New CommonXMLFileDORTELOR.struClientInfo,
+                                                           New CommonXMLFileDORTELOR.struConfirmerInfo, New CommonXMLFileDORTELOR.struPublisherInfo,
+                                                           p, Elements(), msg), msg)
+        Dim more = Elements()
+        more(0).CAS番号 = "117-81-7" : more.Rows.RemoveAt(1)
+        Assert.True(CommonXMLFileDORTELOR.funcblnAddElementInfo(file, more, msg), msg)
+        Dim back As New CommonDataSet.IngredientInfoDataTableDataTable()
+        Assert.True(CommonXMLFileDORTELOR.funcblnGetElementInfo(file, back, msg), msg)
+        Assert.Equal({"7439-92-1", "7440-43-9", "117-81-7"}, back.Rows.Cast(Of DataRow)().Select(Function(x) CStr(x("CAS番号"))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub InputChecksAndNullSafeConversions()
+        Assert.True(CommonUtils.P_FuncblnCheckNumDate("2019-04-01"))
+        Assert.True(CommonUtils.P_FuncblnCheckNumDate(""))
+        Assert.False(CommonUtils.P_FuncblnCheckNumDate("2019/04/01"))
+        Assert.False(CommonUtils.P_FuncblnCheckNumDate("2019-13-01"))
+        Assert.True(CommonUtils.P_FuncblnCheckEn("Acme Ltd."))
+        Assert.False(CommonUtils.P_FuncblnCheckEn("ｱｸﾒ"))
+        Assert.False(CommonUtils.P_FuncblnCheckEn("かな"))
+        Assert.False(CommonUtils.P_FuncblnCheckEn("O'Neil"))
+        Assert.True(CommonUtils.P_FuncblnCheckIllegalstring("Sample A1"))
+        Assert.False(CommonUtils.P_FuncblnCheckIllegalstring("A/B"))
+        Assert.False(CommonUtils.P_FuncblnCheckIllegalstring("A]B"))
+        Assert.False(CommonUtils.P_FuncblnCheckIllegalstring("A_B"))
+        Assert.Equal("", CommonUtils.P_FuncGetString(DBNull.Value))
+        Assert.Equal("x", CommonUtils.P_FuncGetString("x"))
+        Assert.Equal(0, CommonUtils.P_FuncGetInt(Nothing))
+        Assert.Equal(0, CommonUtils.P_FuncGetInt("abc"))
+        Assert.Equal(12, CommonUtils.P_FuncGetInt("12"))
+    End Sub
+
+    <Fact>
+    Public Sub ErrorRowCarriesKindTextAndCode()
+        NewFolder()
+        Dim errs As DataTable = New CommonDataSet.ErrorDataTableDataTable()
+        OnUi(Sub() CommonUtils.P_SubSetMsg("AW10011", "IEC62474-D-0003", "", "", "Form", "3", "Item", errs))
+        Dim r = CType(errs.Rows(0), CommonDataSet.ErrorDataTableRow)
+        Assert.Equal(New CommonLanguageManager().funcstrTranslatestr("MESSAGE", "WARN", "?"), r.種別)
+        Assert.Equal("Form", r.画面名) : Assert.Equal("3", r.行番号) : Assert.Equal("Item", r.項目名) : Assert.Equal("AW10011", r.エラーID)
+        Assert.Contains("IEC62474-D-0003", r.エラー内容)
+    End Sub
+
+    <Fact>
+    Public Sub FileHelpersRemoveListAndDetectLocks()
+        Dim dir = NewFolder()
+        Dim io As New CommonFileIo()
+        For Each n In {"a.txt", "b.xml"}
+            System.IO.File.WriteAllText(Path.Combine(dir, n), "x")
+        Next
+        Directory.CreateDirectory(Path.Combine(dir, "sub"))
+        Assert.True(io.funcBoolRemoveFolder(dir, ".txt"))
+        Assert.Equal({Path.Combine(dir, "b.xml")}, io.funcListGetAllFile(dir))
+        Assert.True(Directory.Exists(Path.Combine(dir, "sub")))
+        Assert.Null(io.funcListGetAllFile(Path.Combine(dir, "none")))
+        Dim xml = Path.Combine(dir, "b.xml")
+        Assert.False(CommonFileIo.isFileLocked(xml))
+        Using fs As New FileStream(xml, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            Assert.True(CommonFileIo.isFileLocked(xml))
+        End Using
+        System.IO.File.SetAttributes(xml, FileAttributes.ReadOnly)
+        Assert.True(CommonFileIo.isFileLocked(xml))
+        System.IO.File.SetAttributes(xml, FileAttributes.Normal)
+        Assert.Matches("^" & CommonUtils.P_strFunctionIdIAA01 & "_Error_\d{14}_P1_003\.xml$", CommonUtils.P_StrErrorFileNm("P1", "", 2))
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseCreatedWrittenAndReadWithParameters()
+        Dim db As New SQLiteDBHelper(Path.Combine(NewFolder(), "t.db"))
+        db.subCreateDB()
+        db.subOpenDB()
+        Dim n As Integer
+        db.subExecuteSql("CREATE TABLE T (A TEXT NOT NULL DEFAULT 'x')", n)
+        db.subExecuteSql("INSERT INTO T DEFAULT VALUES", n)
+        Assert.Equal(1, n)
+        Dim reader As System.Data.SQLite.SQLiteDataReader = Nothing
+        db.subExecuteReader("SELECT COUNT(*) FROM T WHERE A = @a", {New System.Data.SQLite.SQLiteParameter("@a", "x")}, reader)
+        Assert.True(reader.Read())
+        Assert.Equal(1L, reader.GetInt64(0))
+        reader.Close()
+        db.subCloseDB()
     End Sub
 
 End Class
