@@ -759,7 +759,7 @@ Partial Public Class CommonXMLFileIAA
         ' A strict winner is required, and a tie returns Nothing. Example: bytes E3 81 82 score
         ' Shift_JIS 2 (E3 81), EUC 0 and UTF-8 3, so UTF-8 wins.
         If eucJpBytes > sjisBytes AndAlso eucJpBytes > utf8Bytes Then
-            Return Encoding.GetEncoding(51936)
+            Return Encoding.GetEncoding(51932)
         ElseIf sjisBytes > eucJpBytes AndAlso sjisBytes > utf8Bytes Then
             Return Encoding.GetEncoding(932)
         ElseIf utf8Bytes > eucJpBytes AndAlso utf8Bytes > sjisBytes Then

@@ -196,7 +196,7 @@ Public Class CommonLibraryTests
     Private Shared Function Jgp(ByVal version As String) As String
         Return t("100", "0", version, "REF-9", "2019/06/01", "", "", "", "2019/06/02") &
                t("110", "Dept", "Carl", "03-1", "", "c@x", "", "", "", "Maker Co", "Tokyo", "Sales", "Pete", "03-2", "", "p@x", "", "", "", "Client Co", "111", "222", "pc", "cc") &
-               t("120", "Bu", "Karl", "Maker L", "Tokyo L", "Sales L", "Pete L", "Client L", "pc L", "cc L") &
+               t("120", "部", "カール", "メーカ", "東京", "営業", "ピート", "依頼元", "コメント", "備考") &
                t("200", "C-1", "Client relay", "", "", "", "Maker Co", "RL-1", "", "", "", "piece", "2", "", "", "", "", "", "", "", "", "1", "2019/06/03") &
                t("300", "A01", "", "10") &
                t("600", "U001", "solder", "pin", "", "50") &
@@ -212,12 +212,12 @@ Public Class CommonLibraryTests
         Dim dir = NewFolder()
         ComCConstIAA.P_strTempPath = dir
         Dim file = Path.Combine(dir, "in.jgp4")
-        System.IO.File.WriteAllText(file, Jgp("4.00"))
+        System.IO.File.WriteAllText(file, Jgp("4.00"), System.Text.Encoding.GetEncoding(51932)) ' EUC-JP
         Dim c As IAA.struClientInfo, pb As IAA.struPublisherInfo
         Dim products As New CommonDataSet.ProductDataTableDataTable(), errs As New CommonDataSet.ErrorDataTableDataTable(), msg As String = ""
         Assert.True(IAA.funcblnJGPSSIConvert(file, c, pb, products, errs, msg), msg)
         Assert.Equal("REF-9", c.整理番号) : Assert.Equal("2019-06-01", c.依頼日) : Assert.Equal("Client Co", c.会社名英)
-        Assert.Equal("Maker Co", pb.会社名英) : Assert.Equal("2019-06-02", pb.作成日)
+        Assert.Equal("Maker Co", pb.会社名英) : Assert.Equal("2019-06-02", pb.作成日) : Assert.Equal("依頼元", c.会社名ローカル)
         Assert.Equal(2, products.Rows.Count)
         Assert.Equal("RL-1", products(0).製品品番) : Assert.Equal("SW-2", products(1).製品品番) : Assert.Equal("2", products(0).規制情報入力状況)
         Assert.Equal(Path.Combine(dir, "Work", "Article_RL-1_001.xml"), products(0).XMLパス)
