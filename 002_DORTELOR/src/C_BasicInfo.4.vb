@@ -713,8 +713,8 @@ Partial Public Class C_BasicInfo
                 '項目3.0 20190830 To Be No.No.SCM3-222 start
                 Dim strProductNm As String = BasicSpread_Sheet.Cells(0, 4).Value
                 ' As in the package loop, the copy is named from the product name in row 0, not
-                ' from the appended row.
-                Dim strName As String = P_StrRealTempFileNm(P_StrProductAfterNm(strProductNm), 1)
+                ' from the appended row, and numbered with the appended row's 1-based number.
+                Dim strName As String = P_StrRealTempFileNm(P_StrProductAfterNm(strProductNm), intProductLastRowIndex + 2)
                 'CS2-059 20210518 start
                 Dim strTemp = Path.Combine(P_strTempPath, strName)
                 'CS2-059 20210518 end

@@ -15,6 +15,9 @@ Public Module ProgramStart
     Public ReadOnly Shown As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
     Public ReadOnly FileAnswers As New Queue(Of String)
+    ''' <summary>Actions run, one each, on the next modal program forms (ShowDialog) that open.</summary>
+    Public ReadOnly OnNextDialog As New Queue(Of Action(Of Form))
+    Private ReadOnly dialogsSeen As New HashSet(Of Form)
 
     Private uiThread As Thread
     Private marshal As Control
@@ -80,6 +83,9 @@ Public Module ProgramStart
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name = "DialogForm" Then AnswerFileDialog(f)
+            If f.Modal AndAlso OnNextDialog.Count > 0 AndAlso f.GetType().Assembly Is GetType(DORTELOR.C_BasicInfo).Assembly AndAlso dialogsSeen.Add(f) Then
+                f.BeginInvoke(OnNextDialog.Dequeue(), f)
+            End If
             If f.GetType().Name <> "MessageBoxForm" Then Continue For
             Dim textField As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Shown.Add(If(textField Is Nothing, f.Text, CStr(textField.GetValue(f))))
