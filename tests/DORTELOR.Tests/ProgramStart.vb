@@ -15,6 +15,8 @@ Public Module ProgramStart
     Public ReadOnly Shown As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
     Public ReadOnly FileAnswers As New Queue(Of String)
+    ''' <summary>Each action is run once, on the next modal form of the program that is open (ShowDialog).</summary>
+    Public ReadOnly OnNextDialog As New Queue(Of Action(Of Form))
 
     Private uiThread As Thread
     Private marshal As Control
@@ -78,6 +80,10 @@ Public Module ProgramStart
     End Sub
 
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        If OnNextDialog.Count > 0 Then
+            Dim dlg As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.GetType().Assembly Is GetType(DORTELOR.C_BasicInfo).Assembly)
+            If dlg IsNot Nothing Then OnNextDialog.Dequeue()(dlg)
+        End If
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name = "DialogForm" Then AnswerFileDialog(f)
             If f.GetType().Name <> "MessageBoxForm" Then Continue For
