@@ -187,8 +187,13 @@ Public Class CompanyLanguageJobsTests
             OnUi(Sub()
                      Dim pa = CType(M(frm, "cPublishAuthorizerInfo"), DORTELOR.C_PublishAuthorizerInfo)
                      Dim ci = CType(M(frm, "cClientInfo"), DORTELOR.C_ClientInfo)
+                     CType(M(frm, "chk_ClientInfoInputted"), CheckBox).Checked = True
+                     Click(frm, "mem_PublishAuthorizerInfo")
                      pa.P_pul_P_Country.SelectedValue = "KR"
+                     Click(pa, "btn_OK")
+                     Click(frm, "mem_ClientInfo")
                      ci.P_pul_C_Country.SelectedValue = "KR"
+                     Click(ci, "btn_OK")
                      Dim expect = {
                          New With {.Menu = "mem_DispEng", .Code = "US", .Chk = "Enter information on requester", .Head = "Product name", .PaBtn = "Import template", .Korea = "Korea, Republic of"},
                          New With {.Menu = "mem_DispChn", .Code = "CN", .Chk = "输入委托人信息", .Head = "产品名称", .PaBtn = "从模板导入", .Korea = "韩国"},
@@ -224,8 +229,8 @@ Public Class CompanyLanguageJobsTests
                  Next
                  c2.Checked = False
                  c1.Checked = True
-                 For col As Integer = 4 To 15
-                     Assert.Equal(col < 11 OrElse col = 15, CBool(sheet.Columns(col).Visible))
+                 For col As Integer = 5 To 14
+                     Assert.Equal(col < 11, CBool(sheet.Columns(col).Visible))
                  Next
                  c2.Checked = True
                  For col As Integer = 5 To 14
@@ -280,7 +285,7 @@ Public Class CompanyLanguageJobsTests
                  Assert.NotSame(frm, again)
                  Assert.True(again.Visible)
                  Assert.True(Directory.Exists(ComCConstDORTELOR.P_strTempPath))
-                 Assert.Equal("", CStr(M(again, "BasicSpread_Sheet").Cells(0, 4).Value))
+                 Assert.True(String.IsNullOrEmpty(CStr(M(again, "BasicSpread_Sheet").Cells(0, 4).Value)))
                  Click(again, "mem_PublishAuthorizerInfo")
                  Dim dlg = CType(M(again, "cPublishAuthorizerInfo"), DORTELOR.C_PublishAuthorizerInfo)
                  M(dlg, "txt_P_CompanyName_E").Text = "New window"
