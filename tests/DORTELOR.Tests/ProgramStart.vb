@@ -18,6 +18,7 @@ Public Module ProgramStart
     ''' <summary>Actions run, one each, on the next modal program forms (ShowDialog) that open.</summary>
     Public ReadOnly OnNextDialog As New Queue(Of Action(Of Form))
     Private ReadOnly dialogsSeen As New HashSet(Of Form)
+    Private ReadOnly formsSeen As New HashSet(Of Form)
 
     Private uiThread As Thread
     Private marshal As Control
@@ -74,6 +75,9 @@ Public Module ProgramStart
                                   ready.Set()
                                   Application.Run()
                               End Sub)
+        ' Mono's Form finalizer touches the owner form's font, which is gone at process exit: the
+        ' windows seen open during the run are left unfinalized.
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() formsSeen.Concat(Application.OpenForms.Cast(Of Form)()).ToList().ForEach(AddressOf GC.SuppressFinalize)
         uiThread.IsBackground = True
         uiThread.SetApartmentState(ApartmentState.STA)
         uiThread.Start()
@@ -82,6 +86,7 @@ Public Module ProgramStart
 
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            formsSeen.Add(f)
             If f.GetType().Name = "DialogForm" Then AnswerFileDialog(f)
             If f.Modal AndAlso OnNextDialog.Count > 0 AndAlso f.GetType().Assembly Is GetType(DORTELOR.C_BasicInfo).Assembly AndAlso dialogsSeen.Add(f) Then
                 f.BeginInvoke(OnNextDialog.Dequeue(), f)
