@@ -15,6 +15,9 @@ Public Module ProgramStart
     Public ReadOnly Shown As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
     Public ReadOnly FileAnswers As New Queue(Of String)
+    ''' <summary>Actions run, one each, on the next modal program forms (ShowDialog) that open; the form is closed after.</summary>
+    Public ReadOnly DialogActions As New Queue(Of Action(Of Form))
+    Private ReadOnly dialogsSeen As New List(Of Form)
 
     Private uiThread As Thread
     Private marshal As Control
@@ -80,6 +83,19 @@ Public Module ProgramStart
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name = "DialogForm" Then AnswerFileDialog(f)
+            If DialogActions.Count > 0 AndAlso f.Modal AndAlso Not dialogsSeen.Contains(f) AndAlso f.GetType().Assembly Is GetType(DORTELOR.C_BasicInfo).Assembly Then
+                dialogsSeen.Add(f)
+                Dim act As Action(Of Form) = DialogActions.Dequeue()
+                f.BeginInvoke(New MethodInvoker(Sub()
+                                                    Try
+                                                        act(f)
+                                                    Catch ex As Exception
+                                                        Shown.Add("DialogActions: " & ex.Message)
+                                                    Finally
+                                                        If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                                                    End Try
+                                                End Sub))
+            End If
             If f.GetType().Name <> "MessageBoxForm" Then Continue For
             Dim textField As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Shown.Add(If(textField Is Nothing, f.Text, CStr(textField.GetValue(f))))
