@@ -406,6 +406,7 @@ Partial Public Class C_BasicInfo
             cInputAddRowCount.subSetRowCount(BasicSpread_Sheet.RowCount)
             cInputAddRowCount.ShowDialog()
             cInputAddRowCount.Focus()
+            cInputAddRowCount.Dispose()
         Catch ex As Exception
             CommonLog.Loggers.Out().Error(ex.ToString)
             CommonUtils.errorContent = ex
@@ -676,6 +677,7 @@ Partial Public Class C_BasicInfo
             Dim frmSpreadSearch As C_SpreadSearch
             frmSpreadSearch = New C_SpreadSearch(BasicSpread, String.Empty)
             frmSpreadSearch.ShowDialog()
+            frmSpreadSearch.Dispose()
         End If
 
     End Sub

@@ -81,6 +81,7 @@ Public Module ProgramStart
     End Sub
 
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        dialogsSeen.RemoveAll(Function(x) Not Application.OpenForms.Cast(Of Form)().Contains(x))
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name = "DialogForm" Then AnswerFileDialog(f)
             If DialogActions.Count > 0 AndAlso f.Modal AndAlso Not dialogsSeen.Contains(f) AndAlso f.GetType().Assembly Is GetType(DORTELOR.C_BasicInfo).Assembly Then
