@@ -15,7 +15,7 @@ Public Module ProgramStart
     Public ReadOnly Shown As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
     Public ReadOnly FileAnswers As New Queue(Of String)
-    ''' <summary>Actions run, one each, on the next modal program forms (ShowDialog) that open.</summary>
+    ''' <summary>Actions run, one each, on the next modal program forms (ShowDialog) that open; the form is closed after.</summary>
     Public ReadOnly OnNextDialog As New Queue(Of Action(Of Form))
     Private ReadOnly dialogsSeen As New HashSet(Of Form)
     Private ReadOnly formsSeen As New HashSet(Of Form)
@@ -85,11 +85,21 @@ Public Module ProgramStart
     End Sub
 
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        dialogsSeen.RemoveWhere(Function(x) Not Application.OpenForms.Cast(Of Form)().Contains(x))
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             formsSeen.Add(f)
             If f.GetType().Name = "DialogForm" Then AnswerFileDialog(f)
-            If f.Modal AndAlso OnNextDialog.Count > 0 AndAlso f.GetType().Assembly Is GetType(DORTELOR.C_BasicInfo).Assembly AndAlso dialogsSeen.Add(f) Then
-                f.BeginInvoke(OnNextDialog.Dequeue(), f)
+            If OnNextDialog.Count > 0 AndAlso f.Modal AndAlso f.GetType().Assembly Is GetType(DORTELOR.C_BasicInfo).Assembly AndAlso dialogsSeen.Add(f) Then
+                Dim act As Action(Of Form) = OnNextDialog.Dequeue()
+                f.BeginInvoke(New MethodInvoker(Sub()
+                                                    Try
+                                                        act(f)
+                                                    Catch ex As Exception
+                                                        Shown.Add("OnNextDialog: " & ex.Message)
+                                                    Finally
+                                                        If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                                                    End Try
+                                                End Sub))
             End If
             If f.GetType().Name <> "MessageBoxForm" Then Continue For
             Dim textField As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
