@@ -121,6 +121,8 @@ Public Class CommonLibraryTests
         System.IO.File.WriteAllText(bad, "<x/>")
         Assert.False(IAA.funcblnSetClientInfo(bad, New IAA.struBaseInfo, c, pb, msg))
         Assert.Equal("AE00198", msg)
+        Assert.NotNull(CommonUtils.errorContent)
+        CommonUtils.errorContent = Nothing ' the caller's next message would show it
     End Sub
 
     <Fact>
