@@ -465,6 +465,7 @@ Partial Public Class C_BasicInfo
             'CS1-065 20201021 end
             cVersion.ShowDialog()
             cVersion.Focus()
+            cVersion.Dispose()
 
         Catch ex As Exception
             Common.CommonLog.Loggers.Out().Error(ex.ToString)
@@ -489,6 +490,7 @@ Partial Public Class C_BasicInfo
             cSystem.subSetLanguage()
             cSystem.ShowDialog()
             cSystem.BringToFront()
+            cSystem.Dispose()
             '項目3.0 20190426 To Be No.SCM3-2 end
         Catch ex As Exception
             Common.CommonLog.Loggers.Out().Error(ex.ToString)

@@ -559,6 +559,7 @@ Partial Public Class C_BasicInfo
                 ' closes.
                 cRecognitionChk.Owner = Me
                 cRecognitionChk.ShowDialog()
+                cRecognitionChk.Dispose()
             End If
 
         Catch ex As Exception
