@@ -326,17 +326,23 @@ Public Class IMJ01
 
             ' This sits outside the If. With no tables, strTempFolder is still empty here and the
             ' call ends in the Catch.
-            Process.Start(strTempFolder)
+            ' Where no program opens a folder (Mono without a desktop), the sheets stay in strTempFolder.
+            Try
+                Process.Start(strTempFolder)
+            Catch ex As System.ComponentModel.Win32Exception
+                CommonLog.Loggers.Out().Warn(ex.ToString())
+            End Try
 
         Catch ex As Exception
             CommonUtils.errorContent = ex
             CommonUtils.P_FuncMsgDisp("CE00159", 0, "")
             CommonLog.Loggers.Out().Error(ex.ToString())
         Finally
-            ' The dialog closes after Open whatever the outcome.
-            Me.Close()
+            ' The dialog closes after Open whatever the outcome. It is enabled first, as Mono
+            ' ignores Close on a disabled form.
             frmThis = Me
             CommonUtils.P_SubEnable(frmThis)
+            Me.Close()
             CommonLog.Loggers.Out().Info("subBtnOpenClick(Object, EventArgs) end")
         End Try
     End Sub
@@ -617,6 +623,8 @@ Public Class IMJ01
                 Common.CommonCompressFiles.subCompressed(strExcelFolderPath, strFilePath)
                 comFileIo.funcBoolRemoveAll(strExcelFolderPath, True)
                 CommonUtils.P_FuncMsgDisp("CI00007", 0, "")
+                ' Enabled first (Save disabled it), as Mono ignores Close on a disabled form.
+                CommonUtils.P_SubEnable(Me)
                 Me.Close()
             End If
         Catch ex As Exception

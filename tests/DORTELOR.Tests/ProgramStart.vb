@@ -15,6 +15,8 @@ Public Module ProgramStart
     Public ReadOnly Shown As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
     Public ReadOnly FileAnswers As New Queue(Of String)
+    ''' <summary>Each action runs (posted) on the next modal form of the program (ShowDialog) that is shown.</summary>
+    Public ReadOnly DialogActions As New Queue(Of Action(Of Form))
 
     Private uiThread As Thread
     Private marshal As Control
@@ -80,6 +82,10 @@ Public Module ProgramStart
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name = "DialogForm" Then AnswerFileDialog(f)
+            If DialogActions.Count > 0 AndAlso f.Modal AndAlso f.Visible AndAlso f.GetType().Assembly Is GetType(DORTELOR.C_BasicInfo).Assembly Then
+                Dim act As Action(Of Form) = DialogActions.Dequeue()
+                marshal.BeginInvoke(New MethodInvoker(Sub() act(f)))
+            End If
             If f.GetType().Name <> "MessageBoxForm" Then Continue For
             Dim textField As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Shown.Add(If(textField Is Nothing, f.Text, CStr(textField.GetValue(f))))
