@@ -147,7 +147,8 @@ Public Class ExcelOutputTests
                  DialogActions.Enqueue(Sub(d) Member(d, "btn_Open").PerformClick())
                  Member(frm, "mem_BasicInfoOutput").PerformClick()
              End Sub)
-        Dim opened As String() = Directory.GetDirectories(Path.GetTempPath(), "*_Temp_*").Except(before).ToArray()
+        Dim opened As String() = Directory.GetDirectories(Path.GetTempPath(), "*_Temp_*").Except(before) _
+            .Where(Function(d) Directory.GetFiles(d, "*_PB-002_002.xlsx").Length > 0).ToArray()
         Assert.Single(opened)
         Dim names As String() = Directory.GetFiles(opened(0)).OrderBy(Function(f) f).ToArray()
         Assert.Equal(2, names.Length)
