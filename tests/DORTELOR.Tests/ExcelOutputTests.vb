@@ -112,7 +112,7 @@ Public Class ExcelOutputTests
                  country = Member(Member(frm, "cPublishAuthorizerInfo"), "pul_P_Country").Text
                  ver = CStr(Member(frm, "strVer"))
                  Shown.Clear()
-                 DialogActions.Enqueue(Sub(d) Member(d, "btn_Save").PerformClick())
+                 OnNextDialog.Enqueue(Sub(d) Member(d, "btn_Save").PerformClick())
                  FileAnswers.Enqueue(zip)
                  Member(frm, "mem_BasicInfoOutput").PerformClick()
              End Sub)
@@ -144,7 +144,7 @@ Public Class ExcelOutputTests
 
         ' Open: the same sheets unpacked into a new temp folder (no desktop here to show it).
         OnUi(Sub()
-                 DialogActions.Enqueue(Sub(d) Member(d, "btn_Open").PerformClick())
+                 OnNextDialog.Enqueue(Sub(d) Member(d, "btn_Open").PerformClick())
                  Member(frm, "mem_BasicInfoOutput").PerformClick()
              End Sub)
         Dim opened As String() = Directory.GetDirectories(Path.GetTempPath(), "*_Temp_*").Except(before) _

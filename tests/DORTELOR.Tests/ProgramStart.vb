@@ -15,8 +15,10 @@ Public Module ProgramStart
     Public ReadOnly Shown As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
     Public ReadOnly FileAnswers As New Queue(Of String)
-    ''' <summary>Each action runs (posted) on the next modal form of the program (ShowDialog) that is shown.</summary>
-    Public ReadOnly DialogActions As New Queue(Of Action(Of Form))
+    ''' <summary>Actions run, one each, on the next modal program forms (ShowDialog) that open; the form is closed after.</summary>
+    Public ReadOnly OnNextDialog As New Queue(Of Action(Of Form))
+    Private ReadOnly dialogsSeen As New HashSet(Of Form)
+    Private ReadOnly formsSeen As New HashSet(Of Form)
 
     Private uiThread As Thread
     Private marshal As Control
@@ -73,6 +75,9 @@ Public Module ProgramStart
                                   ready.Set()
                                   Application.Run()
                               End Sub)
+        ' Mono's Form finalizer touches the owner form's font, which is gone at process exit: the
+        ' windows seen open during the run are left unfinalized.
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() formsSeen.Concat(Application.OpenForms.Cast(Of Form)()).ToList().ForEach(AddressOf GC.SuppressFinalize)
         uiThread.IsBackground = True
         uiThread.SetApartmentState(ApartmentState.STA)
         uiThread.Start()
@@ -80,11 +85,22 @@ Public Module ProgramStart
     End Sub
 
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        dialogsSeen.RemoveWhere(Function(x) Not Application.OpenForms.Cast(Of Form)().Contains(x))
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            formsSeen.Add(f)
             If f.GetType().Name = "DialogForm" Then AnswerFileDialog(f)
-            If DialogActions.Count > 0 AndAlso f.Modal AndAlso f.Visible AndAlso f.GetType().Assembly Is GetType(DORTELOR.C_BasicInfo).Assembly Then
-                Dim act As Action(Of Form) = DialogActions.Dequeue()
-                marshal.BeginInvoke(New MethodInvoker(Sub() act(f)))
+            If OnNextDialog.Count > 0 AndAlso f.Modal AndAlso f.GetType().Assembly Is GetType(DORTELOR.C_BasicInfo).Assembly AndAlso dialogsSeen.Add(f) Then
+                Dim act As Action(Of Form) = OnNextDialog.Dequeue()
+                f.BeginInvoke(New MethodInvoker(Sub()
+                                                    Try
+                                                        act(f)
+                                                    Catch ex As Exception
+                                                        Shown.Add("OnNextDialog: " & ex.Message)
+                                                    Finally
+                                                        If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                                                        dialogsSeen.Remove(f) ' Mono keeps a closed dialog Visible and in OpenForms
+                                                    End Try
+                                                End Sub))
             End If
             If f.GetType().Name <> "MessageBoxForm" Then Continue For
             Dim textField As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
