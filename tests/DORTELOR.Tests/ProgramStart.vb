@@ -98,6 +98,7 @@ Public Module ProgramStart
                                                         Shown.Add("OnNextDialog: " & ex.Message)
                                                     Finally
                                                         If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                                                        dialogsSeen.Remove(f) ' Mono keeps a closed dialog Visible and in OpenForms
                                                     End Try
                                                 End Sub))
             End If
