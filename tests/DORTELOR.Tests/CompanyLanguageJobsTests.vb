@@ -105,6 +105,7 @@ Public Class CompanyLanguageJobsTests
                          Dim dlg = CType(M(frm, "cPublishAuthorizerInfo"), DORTELOR.C_PublishAuthorizerInfo)
                          M(dlg, "txt_P_CompanyName_E").Text = "Kept"
                          M(dlg, "txt_AuthorizerName_E").Text = "Kept A"
+                         M(dlg, "txt_PublisherName_E").Text = ""
                          dlg.P_pul_P_Country.SelectedValue = "JP"
                          dlg.P_pul_A_Country.SelectedValue = "JP"
                          Click(dlg, "btn_OK")
