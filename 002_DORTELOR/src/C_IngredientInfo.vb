@@ -345,9 +345,6 @@ Public Class C_IngredientInfo
             ' colours reflect both the lock and the read-only state set above.
             subSpreadDisplay()
 
-            Me.ShowInTaskbar = False
-            ' ←処理がおかしくTaskBarに表示されるので、
-            Me.ShowInTaskbar = True   ' ←応急処置としている
             Me.BringToFront()
             Exit Sub
 
