@@ -976,6 +976,7 @@ Public Class C_IngredientInfo
                         Dim cSubstanceGSelect As New C_SubstanceGSelect(_strVer, strCAS, IngredientSpread_Sheet.ActiveRowIndex)
                         cSubstanceGSelect.Owner = Me
                         cSubstanceGSelect.ShowDialog()
+                        cSubstanceGSelect.Dispose()
                         ' The unlock is repeated after the modal dialog closes, and the click flag
                         ' is reset so MouseUp does not unlock again.
                         IngredientSpread_Sheet.ColumnHeader.Cells(intClickRowIndex, intClickColIndex).Locked = False
@@ -2422,6 +2423,7 @@ Public Class C_IngredientInfo
                     cMessageInfo.ShowDialog()
                     cMessageInfo.Focus()
                     CommonUtils.P_boolNoDispMsgFlg = cMessageInfo.funcGetStatus()
+                    cMessageInfo.Dispose()
                 End If
             End If
         Catch ex As Exception

@@ -15,6 +15,9 @@ Public Module ProgramStart
     Public ReadOnly Shown As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
     Public ReadOnly FileAnswers As New Queue(Of String)
+    ''' <summary>Actions run, one each, on the next forms of the program that open modal (ShowDialog).</summary>
+    Public ReadOnly FormActions As New Queue(Of Action(Of Form))
+    Private ReadOnly actedOn As New List(Of Form)
 
     Private uiThread As Thread
     Private marshal As Control
@@ -80,6 +83,20 @@ Public Module ProgramStart
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name = "DialogForm" Then AnswerFileDialog(f)
+            If f.Modal AndAlso f.Visible AndAlso FormActions.Count > 0 AndAlso Not actedOn.Contains(f) AndAlso
+               f.GetType().Assembly Is GetType(DORTELOR.C_BasicInfo).Assembly Then
+                actedOn.Add(f)
+                Dim act As Action(Of Form) = FormActions.Dequeue()
+                ' Posted, not run in this tick, so that message boxes it opens are answered.
+                f.BeginInvoke(New MethodInvoker(Sub()
+                                                    Try
+                                                        act(f)
+                                                    Catch ex As Exception
+                                                        Shown.Add("FormAction failed: " & ex.Message)
+                                                        f.Close()
+                                                    End Try
+                                                End Sub))
+            End If
             If f.GetType().Name <> "MessageBoxForm" Then Continue For
             Dim textField As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Shown.Add(If(textField Is Nothing, f.Text, CStr(textField.GetValue(f))))
