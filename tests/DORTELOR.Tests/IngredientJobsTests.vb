@@ -94,7 +94,7 @@ Public Class IngredientJobsTests
         ComCConstDORTELOR.P_strTempPath = temp
         Shown.Clear()
         Answers.Clear()
-        FormActions.Clear()
+        OnNextDialog.Clear()
         Try
             body(temp)
         Finally
@@ -129,7 +129,7 @@ Public Class IngredientJobsTests
                          Assert.Equal(4, g.RowCount)
                          ' 選択 on row 0: the picker finds the CAS and hands the substance back.
                          g.ActiveRowIndex = 0 : g.ActiveColumnIndex = 0
-                         FormActions.Enqueue(Sub(pick)
+                         OnNextDialog.Enqueue(Sub(pick)
                                                  CType(M(pick, "txt_SearchKey"), TextBox).Text = "7440-43-9"
                                                  Click(pick, "btn_RefersCasId")
                                                  Click(pick, "btn_Select")
@@ -155,13 +155,13 @@ Public Class IngredientJobsTests
                          Assert.Empty(ErrorCodes())
                          Assert.Contains(Msg("CI00001"), Shown)
                          ' Back to the main window: draft save, then the notice, ticked "don't show again".
-                         FormActions.Enqueue(Sub(note)
+                         OnNextDialog.Enqueue(Sub(note)
                                                  CType(M(note, "chk_ShowMsg"), CheckBox).Checked = True
                                                  Click(note, "btn_Ok")
                                              End Sub)
                          Click(frm, "btn_BasicInfo")
                      End Sub)
-                Assert.Empty(FormActions)
+                Assert.Empty(OnNextDialog)
                 Assert.True(CommonUtils.P_boolNoDispMsgFlg)
                 Dim sheet As SheetView = MainSheet()
                 OnUi(Sub()
@@ -200,7 +200,7 @@ Public Class IngredientJobsTests
                          HeaderClick(frm, 2, 0)
                          Assert.Contains(Msg("CE00047"), Shown)
                          g.ActiveColumnIndex = 1
-                         FormActions.Enqueue(
+                         OnNextDialog.Enqueue(
                              Sub(pick)
                                  Dim dgv As DataGridView = CType(M(pick, "dataGridView"), DataGridView)
                                  Dim key As TextBox = CType(M(pick, "txt_SearchKey"), TextBox)

@@ -15,9 +15,10 @@ Public Module ProgramStart
     Public ReadOnly Shown As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
     Public ReadOnly FileAnswers As New Queue(Of String)
-    ''' <summary>Actions run, one each, on the next forms of the program that open modal (ShowDialog).</summary>
-    Public ReadOnly FormActions As New Queue(Of Action(Of Form))
-    Private ReadOnly actedOn As New List(Of Form)
+    ''' <summary>Actions run, one each, on the next modal program forms (ShowDialog) that open; the form is closed after.</summary>
+    Public ReadOnly OnNextDialog As New Queue(Of Action(Of Form))
+    Private ReadOnly dialogsSeen As New HashSet(Of Form)
+    Private ReadOnly formsSeen As New HashSet(Of Form)
 
     Private uiThread As Thread
     Private marshal As Control
@@ -74,6 +75,9 @@ Public Module ProgramStart
                                   ready.Set()
                                   Application.Run()
                               End Sub)
+        ' Mono's Form finalizer touches the owner form's font, which is gone at process exit: the
+        ' windows seen open during the run are left unfinalized.
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() formsSeen.Concat(Application.OpenForms.Cast(Of Form)()).ToList().ForEach(AddressOf GC.SuppressFinalize)
         uiThread.IsBackground = True
         uiThread.SetApartmentState(ApartmentState.STA)
         uiThread.Start()
@@ -81,19 +85,20 @@ Public Module ProgramStart
     End Sub
 
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        dialogsSeen.RemoveWhere(Function(x) Not Application.OpenForms.Cast(Of Form)().Contains(x))
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            formsSeen.Add(f)
             If f.GetType().Name = "DialogForm" Then AnswerFileDialog(f)
-            If f.Modal AndAlso f.Visible AndAlso FormActions.Count > 0 AndAlso Not actedOn.Contains(f) AndAlso
-               f.GetType().Assembly Is GetType(DORTELOR.C_BasicInfo).Assembly Then
-                actedOn.Add(f)
-                Dim act As Action(Of Form) = FormActions.Dequeue()
-                ' Posted, not run in this tick, so that message boxes it opens are answered.
+            If OnNextDialog.Count > 0 AndAlso f.Modal AndAlso f.GetType().Assembly Is GetType(DORTELOR.C_BasicInfo).Assembly AndAlso dialogsSeen.Add(f) Then
+                Dim act As Action(Of Form) = OnNextDialog.Dequeue()
                 f.BeginInvoke(New MethodInvoker(Sub()
                                                     Try
                                                         act(f)
                                                     Catch ex As Exception
-                                                        Shown.Add("FormAction failed: " & ex.Message)
-                                                        f.Close()
+                                                        Shown.Add("OnNextDialog: " & ex.Message)
+                                                    Finally
+                                                        If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                                                        dialogsSeen.Remove(f) ' Mono keeps a closed dialog Visible and in OpenForms
                                                     End Try
                                                 End Sub))
             End If
