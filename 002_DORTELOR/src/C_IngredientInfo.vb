@@ -345,9 +345,6 @@ Public Class C_IngredientInfo
             ' colours reflect both the lock and the read-only state set above.
             subSpreadDisplay()
 
-            Me.ShowInTaskbar = False
-            ' ←処理がおかしくTaskBarに表示されるので、
-            Me.ShowInTaskbar = True   ' ←応急処置としている
             Me.BringToFront()
             Exit Sub
 
@@ -979,6 +976,7 @@ Public Class C_IngredientInfo
                         Dim cSubstanceGSelect As New C_SubstanceGSelect(_strVer, strCAS, IngredientSpread_Sheet.ActiveRowIndex)
                         cSubstanceGSelect.Owner = Me
                         cSubstanceGSelect.ShowDialog()
+                        cSubstanceGSelect.Dispose()
                         ' The unlock is repeated after the modal dialog closes, and the click flag
                         ' is reset so MouseUp does not unlock again.
                         IngredientSpread_Sheet.ColumnHeader.Cells(intClickRowIndex, intClickColIndex).Locked = False
@@ -2425,6 +2423,7 @@ Public Class C_IngredientInfo
                     cMessageInfo.ShowDialog()
                     cMessageInfo.Focus()
                     CommonUtils.P_boolNoDispMsgFlg = cMessageInfo.funcGetStatus()
+                    cMessageInfo.Dispose()
                 End If
             End If
         Catch ex As Exception
