@@ -1117,6 +1117,7 @@ Public Class C_IngredientInfo
             ' Ctrl+F opens a modal search over this spread with an empty search text.
             Dim cSpreadSearch As New C_SpreadSearch(IngredientSpread, "")
             cSpreadSearch.ShowDialog()
+            cSpreadSearch.Dispose()
         End If
     End Sub
 #End Region
