@@ -10,23 +10,6 @@ Imports Xunit
 ''' </summary>
 Public Class CompanyLanguageJobsTests
 
-    Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
-
-    ''' <summary>A member (control, menu item or field) of a program form, by its name in the code.</summary>
-    Private Shared Function M(ByVal owner As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = owner.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(owner, Nothing)
-        Return owner.GetType().GetField(name, Flags).GetValue(owner)
-    End Function
-
-    Private Shared Sub Click(ByVal owner As Object, ByVal name As String)
-        Dim item As Object = M(owner, name)
-        If TypeOf item Is ToolStripItem Then CType(item, ToolStripItem).PerformClick() Else CType(item, Button).PerformClick()
-    End Sub
-
-    Private Shared Function Msg(ByVal id As String) As String
-        Return New CommonLanguageManager().funcstrTranslatestr("MESSAGE", id, "")
-    End Function
 
     ''' <summary>Runs body with the three template files of DataPATH out of the way, and puts them back.</summary>
     Private Shared Sub WithoutTemplates(ByVal body As Action)
@@ -54,14 +37,14 @@ Public Class CompanyLanguageJobsTests
             Sub()
                 OnUi(Sub()
                          Click(frm, "mem_PublishAuthorizerInfo")
-                         Dim dlg = CType(M(frm, "cPublishAuthorizerInfo"), DORTELOR.C_PublishAuthorizerInfo)
+                         Dim dlg = CType(Member(frm, "cPublishAuthorizerInfo"), DORTELOR.C_PublishAuthorizerInfo)
                          Assert.True(dlg.Visible)
                          Assert.False(frm.Enabled)
-                         M(dlg, "txt_P_CompanyName_E").Text = "Acme Corp"
-                         M(dlg, "txt_P_CompanyName_L").Text = "Acme L"
-                         M(dlg, "txt_PublisherName_E").Text = "John Pub"
+                         Member(dlg, "txt_P_CompanyName_E").Text = "Acme Corp"
+                         Member(dlg, "txt_P_CompanyName_L").Text = "Acme L"
+                         Member(dlg, "txt_PublisherName_E").Text = "John Pub"
                          dlg.P_pul_P_Country.SelectedValue = "JP"
-                         M(dlg, "txt_AuthorizerName_E").Text = "Ann Auth"
+                         Member(dlg, "txt_AuthorizerName_E").Text = "Ann Auth"
                          dlg.P_pul_A_Country.SelectedValue = "KR"
                          Click(dlg, "btn_P_RegistersForm")
                          Click(dlg, "btn_A_RegistersForm")
@@ -71,26 +54,26 @@ Public Class CompanyLanguageJobsTests
                          Assert.Contains("P_CompanyName_E=Acme Corp", Text.Encoding.Unicode.GetString(pFile))
                          Assert.Contains("A_Country=KR", File.ReadAllText(CommonUtils.P_strDataPath & "C_A_DevelopsForm.ini"))
 
-                         M(dlg, "txt_P_CompanyName_E").Text = "Other"
-                         M(dlg, "txt_AuthorizerName_E").Text = ""
+                         Member(dlg, "txt_P_CompanyName_E").Text = "Other"
+                         Member(dlg, "txt_AuthorizerName_E").Text = ""
                          dlg.P_pul_P_Country.SelectedValue = "CN"
                          dlg.P_pul_A_Country.SelectedValue = ""
                          Click(dlg, "btn_P_DevelopsForm")
                          Click(dlg, "btn_A_DevelopsForm")
-                         Assert.Equal("Acme Corp", M(dlg, "txt_P_CompanyName_E").Text)
+                         Assert.Equal("Acme Corp", Member(dlg, "txt_P_CompanyName_E").Text)
                          Assert.Equal("JP", dlg.P_pul_P_Country.SelectedValue)
-                         Assert.Equal("Ann Auth", M(dlg, "txt_AuthorizerName_E").Text)
+                         Assert.Equal("Ann Auth", Member(dlg, "txt_AuthorizerName_E").Text)
                          Assert.Equal("KR", dlg.P_pul_A_Country.SelectedValue)
 
                          Click(dlg, "btn_OK")
                          Assert.False(dlg.Visible)
                          Assert.True(frm.Enabled)
-                         Assert.Equal("Acme Corp", M(frm, "txt_P_CompanyName_E").Text)
-                         Assert.Equal("Acme L", M(frm, "txt_P_CompanyName_L").Text)
-                         Assert.Equal("John Pub", M(frm, "txt_PublisherName_E").Text)
-                         Assert.Equal("Ann Auth", M(frm, "txt_AuthorizerName_E").Text)
-                         Assert.Equal("JP", M(frm, "strPCountry"))
-                         Assert.Equal("KR", M(frm, "strACountry"))
+                         Assert.Equal("Acme Corp", Member(frm, "txt_P_CompanyName_E").Text)
+                         Assert.Equal("Acme L", Member(frm, "txt_P_CompanyName_L").Text)
+                         Assert.Equal("John Pub", Member(frm, "txt_PublisherName_E").Text)
+                         Assert.Equal("Ann Auth", Member(frm, "txt_AuthorizerName_E").Text)
+                         Assert.Equal("JP", Member(frm, "strPCountry"))
+                         Assert.Equal("KR", Member(frm, "strACountry"))
                      End Sub)
             End Sub)
     End Sub
@@ -102,10 +85,10 @@ Public Class CompanyLanguageJobsTests
             Sub()
                 OnUi(Sub()
                          Click(frm, "mem_PublishAuthorizerInfo")
-                         Dim dlg = CType(M(frm, "cPublishAuthorizerInfo"), DORTELOR.C_PublishAuthorizerInfo)
-                         M(dlg, "txt_P_CompanyName_E").Text = "Kept"
-                         M(dlg, "txt_AuthorizerName_E").Text = "Kept A"
-                         M(dlg, "txt_PublisherName_E").Text = ""
+                         Dim dlg = CType(Member(frm, "cPublishAuthorizerInfo"), DORTELOR.C_PublishAuthorizerInfo)
+                         Member(dlg, "txt_P_CompanyName_E").Text = "Kept"
+                         Member(dlg, "txt_AuthorizerName_E").Text = "Kept A"
+                         Member(dlg, "txt_PublisherName_E").Text = ""
                          dlg.P_pul_P_Country.SelectedValue = "JP"
                          dlg.P_pul_A_Country.SelectedValue = "JP"
                          Click(dlg, "btn_OK")
@@ -115,19 +98,19 @@ Public Class CompanyLanguageJobsTests
                          Click(dlg, "btn_P_DevelopsForm")
                          Click(dlg, "btn_A_DevelopsForm")
                          Assert.Equal({Msg("CW00008"), Msg("CW00009")}, Shown.ToArray())
-                         Assert.Equal("Kept", M(dlg, "txt_P_CompanyName_E").Text)
+                         Assert.Equal("Kept", Member(dlg, "txt_P_CompanyName_E").Text)
                          Click(dlg, "btn_P_RegistersForm")
-                         M(dlg, "txt_P_CompanyName_E").Text = "Edited"
+                         Member(dlg, "txt_P_CompanyName_E").Text = "Edited"
                          Answers.Enqueue(DialogResult.Cancel)
                          Click(dlg, "btn_P_DevelopsForm")
-                         Assert.Equal("Edited", M(dlg, "txt_P_CompanyName_E").Text)
-                         M(dlg, "txt_PublisherName_E").Text = "Edited P"
+                         Assert.Equal("Edited", Member(dlg, "txt_P_CompanyName_E").Text)
+                         Member(dlg, "txt_PublisherName_E").Text = "Edited P"
                          dlg.Close()
                          Assert.False(dlg.Visible)
                          Assert.True(frm.Enabled)
-                         Assert.Equal("Kept", M(dlg, "txt_P_CompanyName_E").Text)
-                         Assert.Equal("", M(dlg, "txt_PublisherName_E").Text)
-                         Assert.Equal("Kept A", M(dlg, "txt_AuthorizerName_E").Text)
+                         Assert.Equal("Kept", Member(dlg, "txt_P_CompanyName_E").Text)
+                         Assert.Equal("", Member(dlg, "txt_PublisherName_E").Text)
+                         Assert.Equal("Kept A", Member(dlg, "txt_AuthorizerName_E").Text)
                      End Sub)
             End Sub)
     End Sub
@@ -138,28 +121,28 @@ Public Class CompanyLanguageJobsTests
         WithoutTemplates(
             Sub()
                 OnUi(Sub()
-                         Dim chk = CType(M(frm, "chk_ClientInfoInputted"), CheckBox)
+                         Dim chk = CType(Member(frm, "chk_ClientInfoInputted"), CheckBox)
                          chk.Checked = False
                          chk.Checked = True
-                         Assert.True(M(frm, "mem_ClientInfo").Enabled)
-                         Assert.True(M(frm, "BasicSpread_Sheet").Columns(1).Visible)
+                         Assert.True(Member(frm, "mem_ClientInfo").Enabled)
+                         Assert.True(Member(frm, "BasicSpread_Sheet").Columns(1).Visible)
                          Click(frm, "mem_ClientInfo")
-                         Dim dlg = CType(M(frm, "cClientInfo"), DORTELOR.C_ClientInfo)
+                         Dim dlg = CType(Member(frm, "cClientInfo"), DORTELOR.C_ClientInfo)
                          Assert.True(dlg.Visible)
-                         M(dlg, "txt_C_CompanyName_E").Text = "Req Co"
-                         M(dlg, "txt_ClientName_E").Text = "Rita Req"
+                         Member(dlg, "txt_C_CompanyName_E").Text = "Req Co"
+                         Member(dlg, "txt_ClientName_E").Text = "Rita Req"
                          dlg.P_pul_C_Country.SelectedValue = "CN"
                          Click(dlg, "btn_C_RegistersForm")
                          Assert.Contains("C_ClientName_E=Rita Req", File.ReadAllText(CommonUtils.P_strDataPath & "C_C_DevelopsForm.ini", Text.Encoding.Unicode))
-                         M(dlg, "txt_C_CompanyName_E").Text = ""
+                         Member(dlg, "txt_C_CompanyName_E").Text = ""
                          dlg.P_pul_C_Country.SelectedValue = ""
                          Click(dlg, "btn_C_DevelopsForm")
-                         Assert.Equal("Req Co", M(dlg, "txt_C_CompanyName_E").Text)
+                         Assert.Equal("Req Co", Member(dlg, "txt_C_CompanyName_E").Text)
                          Click(dlg, "btn_OK")
                          Assert.True(frm.Enabled)
-                         Assert.Equal("Req Co", M(frm, "txt_C_CompanyName_E").Text)
-                         Assert.Equal("Rita Req", M(frm, "txt_ClientName_E").Text)
-                         Assert.Equal("CN", M(frm, "strCCountry"))
+                         Assert.Equal("Req Co", Member(frm, "txt_C_CompanyName_E").Text)
+                         Assert.Equal("Rita Req", Member(frm, "txt_ClientName_E").Text)
+                         Assert.Equal("CN", Member(frm, "strCCountry"))
 
                          chk.Focus()
                          Assert.True(chk.Focused)
@@ -168,13 +151,13 @@ Public Class CompanyLanguageJobsTests
                          chk.Checked = False
                          Assert.Equal({Msg("CW00026")}, Shown.ToArray())
                          Assert.True(chk.Checked)
-                         Assert.Equal("Req Co", M(frm, "txt_C_CompanyName_E").Text)
+                         Assert.Equal("Req Co", Member(frm, "txt_C_CompanyName_E").Text)
                          chk.Checked = False
-                         Assert.Equal("", M(frm, "txt_C_CompanyName_E").Text)
-                         Assert.Equal("", M(dlg, "txt_ClientName_E").Text)
-                         Assert.False(M(frm, "mem_ClientInfo").Enabled)
-                         Assert.False(M(frm, "BasicSpread_Sheet").Columns(1).Visible)
-                         Assert.False(M(frm, "BasicSpread_Sheet").Columns(2).Visible)
+                         Assert.Equal("", Member(frm, "txt_C_CompanyName_E").Text)
+                         Assert.Equal("", Member(dlg, "txt_ClientName_E").Text)
+                         Assert.False(Member(frm, "mem_ClientInfo").Enabled)
+                         Assert.False(Member(frm, "BasicSpread_Sheet").Columns(1).Visible)
+                         Assert.False(Member(frm, "BasicSpread_Sheet").Columns(2).Visible)
                      End Sub)
             End Sub)
     End Sub
@@ -186,9 +169,9 @@ Public Class CompanyLanguageJobsTests
         Dim before As String = CommonUtils.P_strLanName
         Try
             OnUi(Sub()
-                     Dim pa = CType(M(frm, "cPublishAuthorizerInfo"), DORTELOR.C_PublishAuthorizerInfo)
-                     Dim ci = CType(M(frm, "cClientInfo"), DORTELOR.C_ClientInfo)
-                     CType(M(frm, "chk_ClientInfoInputted"), CheckBox).Checked = True
+                     Dim pa = CType(Member(frm, "cPublishAuthorizerInfo"), DORTELOR.C_PublishAuthorizerInfo)
+                     Dim ci = CType(Member(frm, "cClientInfo"), DORTELOR.C_ClientInfo)
+                     CType(Member(frm, "chk_ClientInfoInputted"), CheckBox).Checked = True
                      Click(frm, "mem_PublishAuthorizerInfo")
                      pa.P_pul_P_Country.SelectedValue = "KR"
                      Click(pa, "btn_OK")
@@ -202,10 +185,10 @@ Public Class CompanyLanguageJobsTests
                      For Each x In expect
                          Click(frm, x.Menu)
                          Assert.Contains("LangChice=" & x.Code, File.ReadAllText(ini))
-                         Assert.Equal(x.Chk, M(frm, "chk_ClientInfoInputted").Text)
-                         Assert.Equal(x.Head, M(frm, "BasicSpread_Sheet").ColumnHeader.Cells(1, 3).Text)
-                         Assert.Equal(x.PaBtn, M(pa, "btn_P_DevelopsForm").Text)
-                         Assert.Equal(x.PaBtn, M(ci, "btn_C_DevelopsForm").Text)
+                         Assert.Equal(x.Chk, Member(frm, "chk_ClientInfoInputted").Text)
+                         Assert.Equal(x.Head, Member(frm, "BasicSpread_Sheet").ColumnHeader.Cells(1, 3).Text)
+                         Assert.Equal(x.PaBtn, Member(pa, "btn_P_DevelopsForm").Text)
+                         Assert.Equal(x.PaBtn, Member(ci, "btn_C_DevelopsForm").Text)
                          Assert.Equal(x.Korea, pa.P_pul_P_Country.Text)
                          Assert.Equal(x.Korea, ci.P_pul_C_Country.Text)
                      Next
@@ -219,9 +202,9 @@ Public Class CompanyLanguageJobsTests
     Public Sub DetailCheckBoxesShowAndHideTheirColumns()
         Dim frm = MainForm()
         OnUi(Sub()
-                 Dim c1 = CType(M(frm, "chk_DetailsDispSelect1"), CheckBox)
-                 Dim c2 = CType(M(frm, "chk_DetailsDispSelect2"), CheckBox)
-                 Dim sheet = M(frm, "BasicSpread_Sheet")
+                 Dim c1 = CType(Member(frm, "chk_DetailsDispSelect1"), CheckBox)
+                 Dim c2 = CType(Member(frm, "chk_DetailsDispSelect2"), CheckBox)
+                 Dim sheet = Member(frm, "BasicSpread_Sheet")
                  c1.Checked = True
                  c2.Checked = True
                  c1.Checked = False
@@ -246,12 +229,12 @@ Public Class CompanyLanguageJobsTests
         Dim ver As String() = Nothing
         Dim sys As String() = Nothing
         OnNextDialog.Enqueue(Sub(f)
-                                 ver = {f.Text, M(f, "txt_IntegrationVer").Text, M(f, "txt_SubstanceVer").Text, M(f, "txt_SchemaVer").Text}
+                                 ver = {f.Text, Member(f, "txt_IntegrationVer").Text, Member(f, "txt_SubstanceVer").Text, Member(f, "txt_SchemaVer").Text}
                                  Click(f, "btn_Cancel")
                              End Sub)
         OnUi(Sub() Click(frm, "mem_Version"))
         OnNextDialog.Enqueue(Sub(f)
-                                 Dim sheet = M(f, "SystemInfoSheet")
+                                 Dim sheet = Member(f, "SystemInfoSheet")
                                  sys = {f.Text, CStr(sheet.Cells(5, 1).Value), CStr(sheet.Cells(9, 1).Value), CStr(sheet.Cells(10, 1).Value)}
                                  Click(f, "btn_Cancel")
                              End Sub)
@@ -267,7 +250,7 @@ Public Class CompanyLanguageJobsTests
         Dim frm = MainForm()
         Dim temp As String = ComCConstDORTELOR.P_strTempPath
         OnUi(Sub()
-                 Dim sheet = M(frm, "BasicSpread_Sheet")
+                 Dim sheet = Member(frm, "BasicSpread_Sheet")
                  sheet.Cells(0, 4).Value = "P-EXIT"
                  sheet.Cells(0, 12).Value = ""
                  Shown.Clear()
@@ -286,12 +269,12 @@ Public Class CompanyLanguageJobsTests
                  Assert.NotSame(frm, again)
                  Assert.True(again.Visible)
                  Assert.True(Directory.Exists(ComCConstDORTELOR.P_strTempPath))
-                 Assert.True(String.IsNullOrEmpty(CStr(M(again, "BasicSpread_Sheet").Cells(0, 4).Value)))
+                 Assert.True(String.IsNullOrEmpty(CStr(Member(again, "BasicSpread_Sheet").Cells(0, 4).Value)))
                  Click(again, "mem_PublishAuthorizerInfo")
-                 Dim dlg = CType(M(again, "cPublishAuthorizerInfo"), DORTELOR.C_PublishAuthorizerInfo)
-                 M(dlg, "txt_P_CompanyName_E").Text = "New window"
+                 Dim dlg = CType(Member(again, "cPublishAuthorizerInfo"), DORTELOR.C_PublishAuthorizerInfo)
+                 Member(dlg, "txt_P_CompanyName_E").Text = "New window"
                  Click(dlg, "btn_OK")
-                 Assert.Equal("New window", M(again, "txt_P_CompanyName_E").Text)
+                 Assert.Equal("New window", Member(again, "txt_P_CompanyName_E").Text)
              End Sub)
     End Sub
 End Class

@@ -11,14 +11,6 @@ Imports Xunit
 ''' </summary>
 Public Class ExcelOutputTests
 
-    Private Const Flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
-
-    ''' <summary>A control or field of a program form, by its name in the code.</summary>
-    Private Shared Function Member(ByVal o As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = o.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(o, Nothing)
-        Return o.GetType().GetField(name, Flags).GetValue(o)
-    End Function
 
     Private Shared Function Tr(ByVal section As String, ByVal key As String) As String
         Return New CommonLanguageManager().funcstrTranslatestr(section, key, "")

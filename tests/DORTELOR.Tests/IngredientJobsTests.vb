@@ -15,35 +15,18 @@ Public Class IngredientJobsTests
 
     Private Const AllFlags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase
 
-    ''' <summary>A Friend control or field of a form of the program.</summary>
-    Private Shared Function M(ByVal o As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = o.GetType().GetProperty(name, AllFlags)
-        If p IsNot Nothing Then Return p.GetValue(o, Nothing)
-        Return o.GetType().GetField(name, AllFlags).GetValue(o)
-    End Function
-
-    Private Shared Sub Click(ByVal o As Object, ByVal button As String)
-        CType(M(o, button), Button).PerformClick()
-    End Sub
-
-    Private Shared Function Msg(ByVal code As String) As String
-        Dim text As String = ""
-        CommonUtils.P_FuncMsgGet(code, text)
-        Return text
-    End Function
-
     ''' <summary>A click on a header cell of the ingredient grid, as the grid reports it.</summary>
     Private Shared Sub HeaderClick(ByVal frm As C_IngredientInfo, ByVal row As Integer, ByVal col As Integer)
         Dim args = CType(Activator.CreateInstance(GetType(CellClickEventArgs), BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Object() {row, col, True}, Nothing), CellClickEventArgs)
-        GetType(C_IngredientInfo).GetMethod("IngredientSpread_CellClick", AllFlags).Invoke(frm, New Object() {M(frm, "IngredientSpread"), args})
+        GetType(C_IngredientInfo).GetMethod("IngredientSpread_CellClick", AllFlags).Invoke(frm, New Object() {Member(frm, "IngredientSpread"), args})
     End Sub
 
     Private Shared Function Grid(ByVal frm As Form) As SheetView
-        Return CType(M(frm, "IngredientSpread_Sheet"), SheetView)
+        Return CType(Member(frm, "IngredientSpread_Sheet"), SheetView)
     End Function
 
     Private Shared Function MainSheet() As SheetView
-        Return CType(M(MainForm(), "BasicSpread_Sheet"), SheetView)
+        Return CType(Member(MainForm(), "BasicSpread_Sheet"), SheetView)
     End Function
 
     ''' <summary>Types product row 0 of the main window (the only ticked row), with no ingredient data yet.</summary>
@@ -77,7 +60,7 @@ Public Class IngredientJobsTests
     Private Shared Function ErrorCodes() As List(Of String)
         Dim codes As New List(Of String)
         For Each f As C_ContentsError In Application.OpenForms.OfType(Of C_ContentsError)().ToList()
-            For Each r As DataRow In CType(M(f, "errorDataTable"), DataTable).Rows
+            For Each r As DataRow In CType(Member(f, "errorDataTable"), DataTable).Rows
                 codes.Add(CStr(r(5)) & ":" & CStr(r(2)))
             Next
             f.Close()
@@ -130,7 +113,7 @@ Public Class IngredientJobsTests
                          ' 選択 on row 0: the picker finds the CAS and hands the substance back.
                          g.ActiveRowIndex = 0 : g.ActiveColumnIndex = 0
                          OnNextDialog.Enqueue(Sub(pick)
-                                                 CType(M(pick, "txt_SearchKey"), TextBox).Text = "7440-43-9"
+                                                 CType(Member(pick, "txt_SearchKey"), TextBox).Text = "7440-43-9"
                                                  Click(pick, "btn_RefersCasId")
                                                  Click(pick, "btn_Select")
                                              End Sub)
@@ -150,13 +133,13 @@ Public Class IngredientJobsTests
                          HeaderClick(frm, 1, 4)
                          Assert.False(CBool(g.Cells(0, 4).Value))
                          Assert.True(CBool(g.Cells(1, 4).Value))
-                         CType(M(frm, "pul_DeclarationSubstanceM"), ComboBox).SelectedValue = "1"
+                         CType(Member(frm, "pul_DeclarationSubstanceM"), ComboBox).SelectedValue = "1"
                          Click(frm, "btn_ErrChk")
                          Assert.Empty(ErrorCodes())
                          Assert.Contains(Msg("CI00001"), Shown)
                          ' Back to the main window: draft save, then the notice, ticked "don't show again".
                          OnNextDialog.Enqueue(Sub(note)
-                                                 CType(M(note, "chk_ShowMsg"), CheckBox).Checked = True
+                                                 CType(Member(note, "chk_ShowMsg"), CheckBox).Checked = True
                                                  Click(note, "btn_Ok")
                                              End Sub)
                          Click(frm, "btn_BasicInfo")
@@ -181,7 +164,7 @@ Public Class IngredientJobsTests
                          Assert.Equal("Water", g.Cells(1, 0).Text)
                          Assert.Equal("99.5", g.Cells(1, 2).Text)
                          Assert.True(CBool(g.Cells(1, 4).Value))
-                         Assert.Equal("1", CStr(CType(M(frm, "pul_DeclarationSubstanceM"), ComboBox).SelectedValue))
+                         Assert.Equal("1", CStr(CType(Member(frm, "pul_DeclarationSubstanceM"), ComboBox).SelectedValue))
                      End Sub)
             End Sub)
     End Sub
@@ -202,12 +185,12 @@ Public Class IngredientJobsTests
                          g.ActiveColumnIndex = 1
                          OnNextDialog.Enqueue(
                              Sub(pick)
-                                 Dim dgv As DataGridView = CType(M(pick, "dataGridView"), DataGridView)
-                                 Dim key As TextBox = CType(M(pick, "txt_SearchKey"), TextBox)
+                                 Dim dgv As DataGridView = CType(Member(pick, "dataGridView"), DataGridView)
+                                 Dim key As TextBox = CType(Member(pick, "txt_SearchKey"), TextBox)
                                  Dim all As Integer = dgv.RowCount
                                  Dim current As Func(Of String) = Function() CStr(dgv.CurrentRow.Cells(0).Value)
-                                 CType(M(pick, "chk_SubstanceNarrowDown1"), CheckBox).Checked = True
-                                 CType(M(pick, "chk_SubstanceNarrowDown5"), CheckBox).Checked = True
+                                 CType(Member(pick, "chk_SubstanceNarrowDown1"), CheckBox).Checked = True
+                                 CType(Member(pick, "chk_SubstanceNarrowDown5"), CheckBox).Checked = True
                                  Click(pick, "btn_NarrowDown")
                                  seen.Add(String.Join(" ", dgv.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value))))
                                  Click(pick, "btn_Release")
@@ -223,12 +206,12 @@ Public Class IngredientJobsTests
                                  Click(pick, "btn_RefersEcNo")
                                  seen.Add(current())
                                  key.Text = "Lead"
-                                 CType(M(pick, "rad_SearchMethod2"), RadioButton).Checked = True
+                                 CType(Member(pick, "rad_SearchMethod2"), RadioButton).Checked = True
                                  Click(pick, "btn_RefersEName")
                                  seen.Add(current())
                                  key.Text = "no such substance"
                                  Click(pick, "btn_RefersCasId")
-                                 If CType(M(pick, "btn_RefersLName"), Button).Visible Then
+                                 If CType(Member(pick, "btn_RefersLName"), Button).Visible Then
                                      key.Text = "水銀"
                                      Click(pick, "btn_RefersLName")
                                      seen.Add(current())
@@ -265,17 +248,17 @@ Public Class IngredientJobsTests
                          Assert.Equal("Lead", g.Cells(0, 0).Text)
                          Assert.Equal("○", g.Cells(0, 6).Text)
                          Assert.Contains(Msg("CI00006"), Shown)
-                         CType(M(frm, "pul_DeclarationSubstanceM"), ComboBox).SelectedValue = "1"
+                         CType(Member(frm, "pul_DeclarationSubstanceM"), ComboBox).SelectedValue = "1"
                          ' 確定: written to the XML, read-only, the button turns into 確定解除.
                          Click(frm, "btn_Decision")
                          Assert.Contains(Msg("CI00004"), Shown)
-                         Assert.False(String.IsNullOrEmpty(CType(M(frm, "txt_DecisionTime"), TextBox).Text))
-                         Assert.False(CType(M(frm, "btn_Delete"), Button).Enabled)
+                         Assert.False(String.IsNullOrEmpty(CType(Member(frm, "txt_DecisionTime"), TextBox).Text))
+                         Assert.False(CType(Member(frm, "btn_Delete"), Button).Enabled)
                          Assert.Equal("Lead@0,Water@1", SubstanceNames(xml))
                          ' 確定解除: draft again, editable.
                          Click(frm, "btn_Decision")
-                         Assert.Equal("", CType(M(frm, "txt_DecisionTime"), TextBox).Text)
-                         Assert.True(CType(M(frm, "btn_Delete"), Button).Enabled)
+                         Assert.Equal("", CType(Member(frm, "txt_DecisionTime"), TextBox).Text)
+                         Assert.True(CType(Member(frm, "btn_Delete"), Button).Enabled)
                          ' 削除 of the active row; Cancel keeps it.
                          g.ActiveRowIndex = 0
                          Answers.Enqueue(DialogResult.Cancel)
@@ -306,7 +289,7 @@ Public Class IngredientJobsTests
                 Dim frm As C_IngredientInfo = OpenFromButton()
                 OnUi(Sub()
                          Dim g As SheetView = Grid(frm)
-                         Dim decl As ComboBox = CType(M(frm, "pul_DeclarationSubstanceM"), ComboBox)
+                         Dim decl As ComboBox = CType(Member(frm, "pul_DeclarationSubstanceM"), ComboBox)
                          g.Cells(0, 0).Value = "Lead" : g.Cells(0, 1).Value = "7439-92-1" : g.Cells(0, 2).Value = "0" : g.Cells(0, 4).Value = True
                          g.Cells(1, 0).Value = "鉛" : g.Cells(1, 1).Value = "123-45-6" : g.Cells(1, 2).Value = "1"
                          Click(frm, "btn_UpdateSubstance")
@@ -324,7 +307,7 @@ Public Class IngredientJobsTests
                          Click(frm, "btn_UpdateSubstance")
                          Click(frm, "btn_Decision")
                          Assert.Equal(New String() {"CE00198:-"}, ErrorCodes().ToArray())
-                         Assert.Equal("", CType(M(frm, "txt_DecisionTime"), TextBox).Text)
+                         Assert.Equal("", CType(Member(frm, "txt_DecisionTime"), TextBox).Text)
                          Assert.DoesNotContain(Msg("CI00004"), Shown)
                          ' An '@' in a comment stops the draft save, so the screen stays open.
                          g.Cells(1, 3).Value = "a@b"
@@ -352,14 +335,14 @@ Public Class IngredientJobsTests
                          sheet.Cells(0, 17).Value = "2"
                          sheet.Cells(0, 20).Value = "1"
                          Dim args = CType(Activator.CreateInstance(GetType(CellClickEventArgs), BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Object() {0, 10, False}, Nothing), CellClickEventArgs)
-                         GetType(C_BasicInfo).GetMethod("BasicSpread_CellDoubleClick", AllFlags).Invoke(main, New Object() {M(main, "BasicSpread"), args})
+                         GetType(C_BasicInfo).GetMethod("BasicSpread_CellDoubleClick", AllFlags).Invoke(main, New Object() {Member(main, "BasicSpread"), args})
                          frm = Application.OpenForms.OfType(Of C_IngredientInfo)().Last()
                          Assert.True(frm.Visible)
                          Assert.False(main.Visible)
-                         Assert.False(CType(M(frm, "btn_Decision"), Button).Enabled)
-                         Assert.False(CType(M(frm, "btn_AllClear"), Button).Enabled)
+                         Assert.False(CType(Member(frm, "btn_Decision"), Button).Enabled)
+                         Assert.False(CType(Member(frm, "btn_AllClear"), Button).Enabled)
                          Assert.True(Grid(frm).Columns(0).Locked)
-                         Assert.True(CType(M(frm, "btn_BasicInfo"), Button).Enabled)
+                         Assert.True(CType(Member(frm, "btn_BasicInfo"), Button).Enabled)
                          CommonUtils.P_boolNoDispMsgFlg = True
                          Click(frm, "btn_BasicInfo")
                          ' Nothing is handed back to the main window's row.

@@ -19,8 +19,8 @@ Public Class MainFileJobsTests
         Dim frm = Fresh(5)
         Dim shci = Path.Combine(NewDir(), "temp.shci")
         OnUi(Sub()
-                 Ctl(frm, "txt_P_ReferenceNo").Text = "REF-T1"
-                 Ctl(frm, "txt_P_CreationDate").Text = "2024-01-15"
+                 Member(frm, "txt_P_ReferenceNo").Text = "REF-T1"
+                 Member(frm, "txt_P_CreationDate").Text = "2024-01-15"
                  For i = 0 To 1
                      SetRow(frm, i, "Name" & i, "P/00" & i, "Maker" & i)
                  Next
@@ -39,7 +39,7 @@ Public Class MainFileJobsTests
                  Dim rows = {0, 1}.Select(Function(i) Cell(frm, i, 3) & "|" & Cell(frm, i, 4) & "|" & Cell(frm, i, 5)).OrderBy(Function(r) r)
                  Assert.Equal({"Name0|P/000|Maker0", "Name1|P/001|Maker1"}, rows)
                  Assert.True(File.Exists(Cell(frm, 1, 15)))
-                 Assert.Equal("REF-T1", Ctl(frm, "txt_P_ReferenceNo").Text)
+                 Assert.Equal("REF-T1", Member(frm, "txt_P_ReferenceNo").Text)
                  Assert.Equal("2", Cell(frm, 0, 19))
              End Sub)
     End Sub
@@ -107,8 +107,8 @@ Public Class MainFileJobsTests
                  Click(frm, "mem_AddMSDSplusScheme")
                  Assert.Equal(1, Sheet(frm).RowCount)
                  Assert.Equal({"Paint", "PA_01", "MakerM", "2"}, {Cell(frm, 0, 3), Cell(frm, 0, 4), Cell(frm, 0, 5), Cell(frm, 0, 17)})
-                 Assert.Equal("MSDS-REF", Ctl(frm, "txt_P_ReferenceNo").Text)
-                 Assert.Equal("Conv Co", Ctl(frm, "txt_P_CompanyName_E").Text)
+                 Assert.Equal("MSDS-REF", Member(frm, "txt_P_ReferenceNo").Text)
+                 Assert.Equal("Conv Co", Member(frm, "txt_P_CompanyName_E").Text)
                  Assert.Contains("7439-92-1", File.ReadAllText(Cell(frm, 0, 15)))
 
                  FileAnswers.Enqueue(old)
@@ -152,13 +152,13 @@ Public Class MainFileJobsTests
         OnUi(Sub()
                  FileAnswers.Enqueue(Chem(dir, "P-R", "2", True))
                  Click(frm, "mem_OpenNewScheme")
-                 Assert.True(CType(Ctl(frm, "chk_ClientInfoInputted"), CheckBox).Checked)
+                 Assert.True(CType(Member(frm, "chk_ClientInfoInputted"), CheckBox).Checked)
                  Sheet(frm).Cells(0, 0).Value = True
                  FileAnswers.Enqueue(shci)
                  Click(frm, "btn_saveClient")
                  Assert.Equal("3", Cell(frm, 0, 18))
 
-                 Ctl(frm, "txt_C_ReferenceNo").Text = ""
+                 Member(frm, "txt_C_ReferenceNo").Text = ""
                  FileAnswers.Enqueue(Path.Combine(dir, "never.shci"))
                  Click(frm, "btn_saveClient")
                  CloseErrorList()
@@ -180,7 +180,7 @@ Public Class MainFileJobsTests
                  Sheet(frm).Cells(0, 0).Value = True
                  FileAnswers.Enqueue(shci)
                  OnNextDialog.Enqueue(Sub(f)
-                                          CType(Ctl(f, "chkExcel"), CheckBox).Checked = True
+                                          CType(Member(f, "chkExcel"), CheckBox).Checked = True
                                           Click(f, "btn_Output")
                                       End Sub)
                  Click(frm, "btn_saveAdmit")
@@ -192,7 +192,7 @@ Public Class MainFileJobsTests
         ' Without an approval date the approval is refused and a temporary package is offered.
         Dim temp = Path.Combine(dir, "unapproved.shci")
         OnUi(Sub()
-                 Ctl(frm, "txt_ApprovalDate").Text = ""
+                 Member(frm, "txt_ApprovalDate").Text = ""
                  FileAnswers.Enqueue(temp)
                  Click(frm, "btn_saveAdmit")
                  CloseErrorList()
@@ -208,7 +208,7 @@ Public Class MainFileJobsTests
     Private Shared Function Fresh(ByVal rowCount As Integer) As Form
         Dim frm As Form = MainForm()
         OnUi(Sub()
-                 CType(Ctl(frm, "chk_ClientInfoInputted"), CheckBox).Checked = False
+                 CType(Member(frm, "chk_ClientInfoInputted"), CheckBox).Checked = False
                  frm.GetType().GetMethod("subClear", Flags).Invoke(frm, Nothing)
                  frm.GetType().GetMethod("subDataGridView", Flags).Invoke(frm, New Object() {rowCount})
                  CommonUtils.P_SubEnable(frm)
@@ -219,19 +219,8 @@ Public Class MainFileJobsTests
         Return frm
     End Function
 
-    Private Shared Function Ctl(ByVal o As Object, ByVal name As String) As Object
-        Dim p = o.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(o, Nothing)
-        Return o.GetType().GetField(name, Flags).GetValue(o)
-    End Function
-
-    Private Shared Sub Click(ByVal o As Object, ByVal name As String)
-        Dim c = Ctl(o, name)
-        If TypeOf c Is ToolStripItem Then CType(c, ToolStripItem).PerformClick() Else CType(c, Button).PerformClick()
-    End Sub
-
     Private Shared Function Sheet(ByVal frm As Form) As Object
-        Return Ctl(frm, "BasicSpread_Sheet")
+        Return Member(frm, "BasicSpread_Sheet")
     End Function
 
     Private Shared Function Cell(ByVal frm As Form, ByVal row As Integer, ByVal col As Integer) As String

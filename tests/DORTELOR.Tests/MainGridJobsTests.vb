@@ -15,21 +15,8 @@ Public Class MainGridJobsTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
-    ''' <summary>A field or WithEvents member of a program object (Friend/Private in the program).</summary>
-    Private Shared Function Member(ByVal o As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = o.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(o, Nothing)
-        Return o.GetType().GetField(name, Flags).GetValue(o)
-    End Function
-
     Private Shared Function Ctl(ByVal o As Object, ByVal name As String) As Control
         Return CType(Member(o, name), Control)
-    End Function
-
-    Private Shared Function Msg(ByVal code As String) As String
-        Dim text As String = ""
-        CommonUtils.P_FuncMsgGet(code, text)
-        Return text
     End Function
 
     Private Shared Function Sheet(ByVal frm As DORTELOR.C_BasicInfo) As SheetView

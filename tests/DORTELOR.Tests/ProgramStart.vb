@@ -62,6 +62,27 @@ Public Module ProgramStart
         Return CType(forms.GetType().GetProperty(formName).GetValue(forms, Nothing), Form)
     End Function
 
+    ''' <summary>A control, menu item or field of a program object, by its name in the code.</summary>
+    Public Function Member(ByVal o As Object, ByVal name As String) As Object
+        Const flags As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase
+        Dim p As PropertyInfo = o.GetType().GetProperty(name, flags)
+        If p IsNot Nothing Then Return p.GetValue(o, Nothing)
+        Return o.GetType().GetField(name, flags).GetValue(o)
+    End Function
+
+    ''' <summary>Clicks a button or menu item of a program form, by its name in the code.</summary>
+    Public Sub Click(ByVal o As Object, ByVal name As String)
+        Dim item As Object = Member(o, name)
+        If TypeOf item Is ToolStripItem Then CType(item, ToolStripItem).PerformClick() Else CType(item, Button).PerformClick()
+    End Sub
+
+    ''' <summary>The text of a message code in the current language, its markers kept.</summary>
+    Public Function Msg(ByVal code As String) As String
+        Dim text As String = ""
+        CommonUtils.P_FuncMsgGet(code, text)
+        Return text
+    End Function
+
     Private Sub EnsureUiThread()
         If marshal IsNot Nothing Then Return
         Dim ready As New ManualResetEvent(False)
