@@ -241,7 +241,7 @@ Public Class CompanyLanguageJobsTests
         OnUi(Sub() Click(frm, "mem_SystemInfo"))
         Dim lang As New CommonLanguageManager()
         Assert.Equal({lang.funcstrTranslatestr("C_Version", "lbl_Title1", ""), "1.00.00", "1.00", "X6.01"}, ver)
-        Assert.Equal({lang.funcstrTranslatestr("C_System", "lbl_Title1", ""), Directory.GetCurrentDirectory(), "1.00.00", "chemSHERPA-C1.06.00"}, sys)
+        Assert.Equal({lang.funcstrTranslatestr("C_System", "lbl_Title1", ""), Directory.GetCurrentDirectory(), "1.00.00", ComCConstDORTELOR.C_HARDCODING_VERSION}, sys)
         Assert.Empty(OnNextDialog)
     End Sub
 

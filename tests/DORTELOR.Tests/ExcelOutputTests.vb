@@ -118,7 +118,7 @@ Public Class ExcelOutputTests
         ' No requester data: rows 15-16 are gone, so everything below moves up two rows.
         Dim a = Cells(files(0))
         Assert.Equal(Tr("C_BasicInfo", "lbl_Cyohyou_Title"), a("A1"))
-        Assert.Equal({ver, "chemSHERPA-C1.06.00", CommonUtils.P_substanceMaxVersion, "REF-X1", "2019-01-02", "2019-01-03"},
+        Assert.Equal({ver, ComCConstDORTELOR.C_HARDCODING_VERSION, CommonUtils.P_substanceMaxVersion, "REF-X1", "2019-01-02", "2019-01-03"},
                      {a("G3"), a("G4"), a("G5"), a("G6"), a("G7"), a("G8")})
         Assert.Equal({"ProdA", "PA-001", "MakerX", "SerY", ""}, {a("G11"), a("G12"), a("G13"), a("G14"), a("G15")})
         Assert.Equal({"AcmeCo", "アクメ", "Pub Person", country, "pub comment", "Auth Person"},

@@ -49,7 +49,7 @@ Public Class MainFileJobsTests
         Dim frm = Fresh(1)
         Dim dir = NewDir()
         Dim foreign = Path.Combine(dir, "foreign.xml")
-        File.WriteAllText(foreign, ChemXml("P-X", "1").Replace("chemSHERPA-C1.06.00", "chemSHERPA-AI1.06.00"))
+        File.WriteAllText(foreign, ChemXml("P-X", "1").Replace(ComCConstDORTELOR.C_HARDCODING_VERSION, ComCConstDORTELOR.C_HARDCODING_VERSION.Replace("-C", "-AI")))
         Dim newer = Path.Combine(dir, "newer.xml")
         File.WriteAllText(newer, ChemXml("P-N", "1").Replace("@1.00.00""", "@9.00.00"""))
         OnUi(Sub()
@@ -297,7 +297,7 @@ Public Class MainFileJobsTests
             "<SupplyCompany name=""Supplier Co"" /></Response></BusinessInfo>" &
             "<Product productFamilyName=""S1"" comment=""" & inputStatus & "@2024-01-12 10:00:00@2@0@@Maker1"">" &
             "<ProductID name=""Name " & no & """ identifier=""" & no & """ effectiveDate=""2024-01-01"" version=""1"" requesterName="""" requesterIdentifier="""" />" &
-            "</Product><ToolNameVersionID identity=""chemSHERPA-C1.06.00@1.00.00"" authority=""chemSHERPA"" /></Main>"
+            "</Product><ToolNameVersionID identity=""" & ComCConstDORTELOR.C_HARDCODING_VERSION & "@1.00.00"" authority=""" & ComCConstDORTELOR.C_HARDCODING_VERSION.Split("-"c)(0) & """ /></Main>"
     End Function
 
     ''' <summary>An MSDSplus file as the converter reads it: each property holds a name node and then its value.</summary>

@@ -119,7 +119,7 @@ Public Class MainGridJobsTests
                  s.Cells(0, 5).Value = New String("m"c, 129)
                  s.Cells(1, 4).Value = "P2"
                  s.Cells(1, 7).Value = "2024-01-01"
-                 s.Cells(1, 14).Value = "chemSHERPA-C1.06.00"
+                 s.Cells(1, 14).Value = ComCConstDORTELOR.C_HARDCODING_VERSION
                  s.Cells(1, 17).Value = "2"
                  Click(frm, "btn_ErrChk")
                  Dim found As List(Of String) = ErrorList()
