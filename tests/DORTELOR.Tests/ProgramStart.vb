@@ -19,6 +19,7 @@ Public Module ProgramStart
     Public ReadOnly OnNextDialog As New Queue(Of Action(Of Form))
     Private ReadOnly dialogsSeen As New HashSet(Of Form)
     Private ReadOnly formsSeen As New HashSet(Of Form)
+    Private ReadOnly fileDialogsAnswered As New HashSet(Of Form)
 
     Private uiThread As Thread
     Private marshal As Control
@@ -44,6 +45,8 @@ Public Module ProgramStart
         OnUi(Sub()
                  If Not started Then
                      Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+                     ' The program's file dialogs open on the desktop folder, as on a desktop machine.
+                     IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
                      CommonLog.Loggers.Out()
                      CommonUtils.P_strTiming = CStr(GetType(DORTELOR.C_BasicInfo).GetField("C_TIMING", BindingFlags.NonPublic Or BindingFlags.Static).GetRawConstantValue())
                      started = True
@@ -107,6 +110,7 @@ Public Module ProgramStart
 
     Private Sub AnswerMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
         dialogsSeen.RemoveWhere(Function(x) Not Application.OpenForms.Cast(Of Form)().Contains(x))
+        fileDialogsAnswered.RemoveWhere(Function(x) Not Application.OpenForms.Cast(Of Form)().Contains(x))
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             formsSeen.Add(f)
             If f.GetType().Name = "DialogForm" Then AnswerFileDialog(f)
@@ -138,7 +142,9 @@ Public Module ProgramStart
             f.DialogResult = DialogResult.Cancel
             Return
         End If
+        If Not fileDialogsAnswered.Add(f) Then Return
         CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dlg), ComboBox).Text = FileAnswers.Dequeue()
-        GetType(FileDialog).GetMethod("OnClickOpenSaveButton", flags).Invoke(dlg, New Object() {Nothing, EventArgs.Empty})
+        ' Posted, so that a message box the dialog opens is answered by the next tick.
+        f.BeginInvoke(New MethodInvoker(Sub() GetType(FileDialog).GetMethod("OnClickOpenSaveButton", flags).Invoke(dlg, New Object() {Nothing, EventArgs.Empty})))
     End Sub
 End Module
