@@ -669,6 +669,14 @@ Namespace FarPoint.Win.Spread
                         Next
                         y += h
                     Next
+                    Dim k As Integer = s.ColumnHeaderAutoSortIndex
+                    If k >= c0 AndAlso k <= c1 AndAlso ColWidth(s, k) > 0 AndAlso s.Columns(k).ShowSortIndicator Then
+                        ' △ ascending, ▽ descending, in the sorted column's last header row
+                        Dim x As Integer = xs(k) + ColWidth(s, k) - 12
+                        Dim ty As Integer = v.Top + hh - (s.HeaderArea.RowHeight(s.HeaderArea.RowCount - 1) + 5) \ 2
+                        Dim up As Boolean = s.Columns(k).SortIndicator = SortIndicator.Ascending
+                        g.DrawPolygon(SystemPens.ControlText, {New Point(x, If(up, ty + 5, ty)), New Point(x + 8, If(up, ty + 5, ty)), New Point(x + 4, If(up, ty, ty + 5))})
+                    End If
                 End If
                 g.SetClip(Rectangle.FromLTRB(clip.Left, v.Top + hh, clip.Right, v.Bottom))
                 Dim yy As Integer = v.Top + hh
@@ -805,11 +813,14 @@ Namespace FarPoint.Win.Spread
             Locate(e.X, e.Y, kind, r, c)
             Select Case kind
                 Case HitHeader
-                    ' Header cells are not changed here; the program's handlers do that.
+                    ' Header cells are not changed here; the program's handlers do that. A click on
+                    ' one column's own header sorts the rows by it where the column allows that.
                     If e.Clicks >= 2 Then
                         RaiseEvent CellDoubleClick(Me, New CellClickEventArgs(r, c, True))
                     Else
                         RaiseEvent CellClick(Me, New CellClickEventArgs(r, c, True))
+                        Dim span As CellRange = s.HeaderArea.FindSpan(r, c)
+                        If s.Columns(c).AllowAutoSort AndAlso (span Is Nothing OrElse span.ColumnCount = 1) Then s.AutoSort(c)
                     End If
                 Case HitRowHeader
                     MoveActive(r, Math.Max(0, s.ActiveColumnIndex))

@@ -53,6 +53,7 @@ Namespace FarPoint.Win.Spread.Model
 
     Public Enum SortIndicator
         Ascending
+        Descending
     End Enum
 
 End Namespace

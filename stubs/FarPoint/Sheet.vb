@@ -234,6 +234,26 @@ Namespace FarPoint.Win.Spread
             Sheet.Changed()
         End Sub
 
+        ''' <summary>Puts the rows of an unbound area in the order of column c's values, blank
+        ''' cells last either way. Whole rows move, with every column's cell data.</summary>
+        Friend Sub SortRows(ByVal c As Integer, ByVal ascending As Boolean)
+            If Table IsNot Nothing OrElse mCount = 0 Then Return
+            GetRow(mCount - 1, True)
+            Dim sign As Integer = If(ascending, 1, -1)
+            Dim sorted As List(Of RowData) = mRows.Take(mCount).
+                OrderBy(Function(rd) String.IsNullOrEmpty(Convert.ToString(rd.GetCell(c, False)?.Value))).
+                ThenBy(Function(rd) rd.GetCell(c, False)?.Value, Comparer(Of Object).Create(Function(a, b) sign * CompareValues(a, b))).ToList()
+            mRows.Clear()
+            mRows.AddRange(sorted)
+        End Sub
+
+        Private Shared Function CompareValues(ByVal a As Object, ByVal b As Object) As Integer
+            If a IsNot Nothing AndAlso b IsNot Nothing AndAlso a.GetType() Is b.GetType() AndAlso TypeOf a Is IComparable Then
+                Return DirectCast(a, IComparable).CompareTo(b)
+            End If
+            Return String.Compare(Convert.ToString(a), Convert.ToString(b), StringComparison.CurrentCulture)
+        End Function
+
         ''' <summary>The span containing (r, c), or Nothing.</summary>
         Friend Function FindSpan(ByVal r As Integer, ByVal c As Integer) As CellRange
             For ar As Integer = r To 0 Step -1
@@ -840,6 +860,20 @@ Namespace FarPoint.Win.Spread
 
         Friend Sub Changed()
             If Owner IsNot Nothing Then Owner.SheetChanged(Me)
+        End Sub
+
+        ''' <summary>A header click on column c: sorts the rows by it, ascending first, then the
+        ''' other way on each further click of the same column.</summary>
+        Friend Sub AutoSort(ByVal c As Integer)
+            Dim col As Column = Columns(c)
+            If ColumnHeaderAutoSortIndex = c AndAlso col.SortIndicator = SortIndicator.Ascending Then
+                col.SortIndicator = SortIndicator.Descending
+            Else
+                col.SortIndicator = SortIndicator.Ascending
+            End If
+            ColumnHeaderAutoSortIndex = c
+            Data.SortRows(c, col.SortIndicator = SortIndicator.Ascending)
+            Changed()
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit

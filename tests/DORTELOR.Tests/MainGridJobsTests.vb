@@ -229,6 +229,57 @@ Public Class MainGridJobsTests
              End Sub)
     End Sub
 
+    ''' <summary>A left click on the main grid's column header cell (row, column).</summary>
+    Private Shared Sub HeaderClick(ByVal spread As FpSpread, ByVal row As Integer, ByVal column As Integer)
+        Dim at As Point = Point.Empty
+        For y As Integer = 0 To 200 Step 2
+            For x As Integer = 0 To spread.Width Step 2
+                Dim hit As HitTestInformation = spread.HitTest(x, y)
+                If at.IsEmpty AndAlso hit.Type = HitTestType.ColumnHeader AndAlso hit.HeaderInfo.Row = row AndAlso hit.HeaderInfo.Column = column Then at = New Point(x, y)
+            Next
+        Next
+        Assert.False(at.IsEmpty)
+        Dim press As New MouseEventArgs(MouseButtons.Left, 1, at.X, at.Y, 0)
+        GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(spread, New Object() {press})
+        GetType(Control).GetMethod("OnMouseUp", Flags).Invoke(spread, New Object() {press})
+    End Sub
+
+    <Fact>
+    Public Sub HeaderClickSortsWholeRowsAscendingThenDescending()
+        Dim frm = MainForm()
+        OnUi(Sub()
+                 ResetMain(frm)
+                 Dim s As SheetView = Sheet(frm)
+                 Dim spread As FpSpread = CType(Member(frm, "BasicSpread"), FpSpread)
+                 Dim names As String() = {"Cc", "Aa", "Bb"}
+                 For r As Integer = 0 To 2
+                     s.Cells(r, 3).Value = names(r)
+                     s.Cells(r, 4).Value = "No." & names(r)
+                     s.Cells(r, 15).Value = names(r) & ".xml"
+                 Next
+                 Dim column = Function(c As Integer) Enumerable.Range(0, 3).Select(Function(r) CStr(s.Cells(r, c).Value)).ToArray()
+
+                 HeaderClick(spread, 1, 3)
+                 Assert.Equal({"Aa", "Bb", "Cc"}, column(3))
+                 Assert.Equal({"No.Aa", "No.Bb", "No.Cc"}, column(4))
+                 Assert.Equal({"Aa.xml", "Bb.xml", "Cc.xml"}, column(15))
+                 Assert.True(String.IsNullOrEmpty(CStr(s.Cells(3, 3).Value)))
+                 Assert.Equal(3, s.ColumnHeaderAutoSortIndex)
+
+                 HeaderClick(spread, 1, 3)
+                 Assert.Equal({"Cc", "Bb", "Aa"}, column(3))
+                 Assert.Equal({"Cc.xml", "Bb.xml", "Aa.xml"}, column(15))
+                 Assert.Equal(Model.SortIndicator.Descending, s.Columns(3).SortIndicator)
+
+                 ' Neither the select-all column nor the product group header (over eight columns) sorts.
+                 HeaderClick(spread, 0, 0)
+                 HeaderClick(spread, 0, 3)
+                 Assert.Equal({"Cc", "Bb", "Aa"}, column(3))
+                 Assert.Equal(3, s.ColumnHeaderAutoSortIndex)
+                 ResetMain(frm)
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub HeaderCheckBoxTicksRowsWithAProductNumberAndUnticksAll()
         Dim frm = MainForm()
@@ -239,27 +290,14 @@ Public Class MainGridJobsTests
                  s.Cells(1, 3).Value = "name only"
                  s.Cells(3, 4).Value = "D"
                  Dim spread As FpSpread = CType(Member(frm, "BasicSpread"), FpSpread)
-                 Dim at As Point = Point.Empty
-                 For y As Integer = 0 To 200 Step 2
-                     For x As Integer = 0 To 150 Step 2
-                         Dim hit As HitTestInformation = spread.HitTest(x, y)
-                         If at.IsEmpty AndAlso hit.Type = HitTestType.ColumnHeader AndAlso hit.HeaderInfo.Row = 2 AndAlso hit.HeaderInfo.Column = 0 Then at = New Point(x, y)
-                     Next
-                 Next
-                 Assert.False(at.IsEmpty)
-                 Dim press As New MouseEventArgs(MouseButtons.Left, 1, at.X, at.Y, 0)
-                 Dim down As MethodInfo = GetType(Control).GetMethod("OnMouseDown", Flags)
-                 Dim up As MethodInfo = GetType(Control).GetMethod("OnMouseUp", Flags)
-                 down.Invoke(spread, New Object() {press})
-                 up.Invoke(spread, New Object() {press})
+                 HeaderClick(spread, 2, 0)
                  Dim ticked = Enumerable.Range(0, s.RowCount).Select(Function(r) CBool(s.Cells(r, 0).Value)).ToArray()
                  Assert.Equal({True, False, False, True, False}, ticked)
                  Assert.True(CBool(s.ColumnHeader.Cells(2, 0).Value))
                  Assert.False(s.ColumnHeader.Cells(2, 0).Locked)
 
                  s.Cells(1, 0).Value = True
-                 down.Invoke(spread, New Object() {press})
-                 up.Invoke(spread, New Object() {press})
+                 HeaderClick(spread, 2, 0)
                  Assert.False(Enumerable.Range(0, s.RowCount).Any(Function(r) CBool(s.Cells(r, 0).Value)))
                  Assert.False(CBool(s.ColumnHeader.Cells(2, 0).Value))
              End Sub)
