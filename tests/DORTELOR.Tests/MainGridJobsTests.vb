@@ -40,10 +40,6 @@ Public Class MainGridJobsTests
         Answers.Clear()
     End Sub
 
-    Private Shared Sub Click(ByVal frm As DORTELOR.C_BasicInfo, ByVal button As String)
-        CType(Ctl(frm, button), Button).PerformClick()
-    End Sub
-
     Private Shared Sub Key(ByVal spread As Control, ByVal k As Keys)
         GetType(Control).GetMethod("OnKeyDown", Flags).Invoke(spread, New Object() {New KeyEventArgs(k)})
     End Sub
