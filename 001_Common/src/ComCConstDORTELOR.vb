@@ -788,7 +788,7 @@ Public Class ComCConstDORTELOR
 
     '①禁則文字を定義する。
     '   使用できない文字を正規表現の文字クラスで定義する
-    Public Shared strInvalidChars As String = "[" & System.Text.RegularExpressions.Regex.Replace("""" & ";&^%$#!%()=~|\-`[{;+:*]},<.>/?_", ".", "\$&") & "]"
+    Public Shared strInvalidChars As String = "[" & System.Text.RegularExpressions.Regex.Replace("""" & ";&^%$#!%()=~|\-`[{;+:*]},<.>/?_", "\W", "\$&") & "]"
 
 
 #End Region
