@@ -48,7 +48,9 @@ Public Class CommonExcel
       End If
     Else
       '新文件的
-      funcBoolNewExcelFile()
+      If funcBoolNewExcelFile() = False Then
+        Return False
+      End If
     End If
 
     ' Excel stays hidden until subOpenExcel or subPreviewExcel makes it visible.
@@ -171,7 +173,9 @@ Public Class CommonExcel
         lastrange = "A51:A" & (51 + dtValue.Rows.Count - 2).ToString
         ' Insert runs while row 50 is on the clipboard, so the new rows take row 50's content and
         ' format.
-        ws.Range(lastrange).Insert()
+        If dtValue.Rows.Count > 1 Then
+          ws.Range(lastrange).Insert()
+        End If
         appXls.CutCopyMode = Microsoft.Office.Interop.Excel.XlCutCopyMode.xlCut
       End If
 
@@ -204,16 +208,18 @@ Public Class CommonExcel
       Next
 
       '貼り付け先を選択
-      If blnFromrtFlg = False Then
+      If blnFromrtFlg = False AndAlso iRowCount > 0 AndAlso iColumnCount > 0 Then
         ' Copies the first target row over the whole block so every row gets its formatting. This
         ' is skipped when blnFromrtFlg is True.
-        ws.Range(strStartPostion).Resize(1, iColumnCount + 1).Copy()
+        ws.Range(strStartPostion).Resize(1, iColumnCount).Copy()
         '貼り付ける
-        ws.Range(strStartPostion).Resize(iRowCount + 1, iColumnCount + 1).PasteSpecial(Microsoft.Office.Interop.Excel.XlPasteType.xlPasteAll, Microsoft.Office.Interop.Excel.XlPasteSpecialOperation.xlPasteSpecialOperationNone)
+        ws.Range(strStartPostion).Resize(iRowCount, iColumnCount).PasteSpecial(Microsoft.Office.Interop.Excel.XlPasteType.xlPasteAll, Microsoft.Office.Interop.Excel.XlPasteSpecialOperation.xlPasteSpecialOperationNone)
       End If
 
       '行数
-      ws.Range(strStartPostion).Resize(iRowCount + 1, iColumnCount + 1).Value = objArrayValue
+      If iRowCount > 0 AndAlso iColumnCount > 0 Then
+        ws.Range(strStartPostion).Resize(iRowCount, iColumnCount).Value = objArrayValue
+      End If
 
       appXls.Range("A1").Select()
 
