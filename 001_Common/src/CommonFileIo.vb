@@ -152,6 +152,10 @@ Public Class CommonFileIo
       dlg.Filter = strFilter
     End If
 
+    If String.IsNullOrEmpty(strFloderName) = False Then
+      dlg.InitialDirectory = strFloderName
+    End If
+
     ' Cancel returns an empty string.
     If (dlg.ShowDialog() = DialogResult.OK) Then
       strTargetPath = dlg.FileName
@@ -177,6 +181,10 @@ Public Class CommonFileIo
     dlg.Multiselect = True
     If String.IsNullOrEmpty(strFilter) = False Then
       dlg.Filter = strFilter
+    End If
+
+    If String.IsNullOrEmpty(strFloderName) = False Then
+      dlg.InitialDirectory = strFloderName
     End If
 
     ' Cancel returns an empty list, never Nothing.
@@ -207,6 +215,10 @@ Public Class CommonFileIo
     'filter
     If String.IsNullOrEmpty(strFilter) = False Then
       dlg.Filter = strFilter
+    End If
+
+    If String.IsNullOrEmpty(strFloderName) = False Then
+      dlg.InitialDirectory = strFloderName
     End If
 
     If dlg.ShowDialog() = DialogResult.OK Then
