@@ -192,16 +192,19 @@ Public Class CommonLanguageManager
                 If TypeOf frm.Controls(i) Is ToolStrip Then
                     Dim objToolStrip As ToolStrip
                     objToolStrip = frm.Controls(i)
-                    ' Every item is cast to ToolStripMenuItem, and only three menu levels are
+                    ' Only ToolStripMenuItem items are translated, and only three menu levels are
                     ' translated.
                     For j As Integer = 0 To objToolStrip.Items.Count - 1
-                        Dim objToolStripMenuItem = CType(objToolStrip.Items(j), ToolStripMenuItem)
+                        Dim objToolStripMenuItem = TryCast(objToolStrip.Items(j), ToolStripMenuItem)
+                        If objToolStripMenuItem Is Nothing Then Continue For
                         objToolStripMenuItem.Text = funcstrTranslatestr(frm.Name, objToolStripMenuItem.Name, objToolStripMenuItem.Text)
                         For k As Integer = 0 To objToolStripMenuItem.DropDownItems.Count - 1
-                            Dim objToolStripMenuItem1 = CType(objToolStripMenuItem.DropDownItems(k), ToolStripMenuItem)
+                            Dim objToolStripMenuItem1 = TryCast(objToolStripMenuItem.DropDownItems(k), ToolStripMenuItem)
+                            If objToolStripMenuItem1 Is Nothing Then Continue For
                             objToolStripMenuItem1.Text = funcstrTranslatestr(frm.Name, objToolStripMenuItem1.Name, objToolStripMenuItem1.Text)
                             For l As Integer = 0 To objToolStripMenuItem1.DropDownItems.Count - 1
-                                Dim objToolStripMenuItem2 = CType(objToolStripMenuItem1.DropDownItems(l), ToolStripMenuItem)
+                                Dim objToolStripMenuItem2 = TryCast(objToolStripMenuItem1.DropDownItems(l), ToolStripMenuItem)
+                                If objToolStripMenuItem2 Is Nothing Then Continue For
                                 objToolStripMenuItem2.Text = funcstrTranslatestr(frm.Name, objToolStripMenuItem2.Name, objToolStripMenuItem2.Text)
                             Next
                         Next
