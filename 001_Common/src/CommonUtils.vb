@@ -2473,9 +2473,9 @@ ErrorOccured:
         Try
             strTempFileNm = String.Empty
 
-            ' The 14-digit yyyyMMddHHmmss stamp comes from the clock when the name is built, so
-            ' names built in different seconds differ even with the same number.
-            strTempFileNm = P_strFunctionIdIAA01 & C_ERROR & Now.ToString(C_DATE_FORMAT) & C_LINE & _
+            ' The time part is the strNowTime passed in, so the name carries the same stamp as the
+            ' other files built for that job.
+            strTempFileNm = P_strFunctionIdIAA01 & C_ERROR & strNowTime & C_LINE & _
                            seihinhinban & C_LINE & _
                            (bango + 1).ToString(C_NO_FORMAT) & C_IEC
 
@@ -2555,6 +2555,8 @@ ErrorOccured:
         If objGraphics.DpiX = C_DISPLAY_DPI_MIDDLE AndAlso objGraphics.DpiX = C_DISPLAY_DPI_MIDDLE Then
             aCombo.ItemHeight = C_ITEM_HEIGHT_MIDDLE
         End If
+        objGraphics.Dispose()
+        myPictureBox.Dispose()
 
     End Sub
 

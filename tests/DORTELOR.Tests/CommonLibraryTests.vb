@@ -318,7 +318,7 @@ Public Class CommonLibraryTests
         System.IO.File.SetAttributes(xml, FileAttributes.ReadOnly)
         Assert.True(CommonFileIo.isFileLocked(xml))
         System.IO.File.SetAttributes(xml, FileAttributes.Normal)
-        Assert.Matches("^" & CommonUtils.P_strFunctionIdIAA01 & "_Error_\d{14}_P1_003\.xml$", CommonUtils.P_StrErrorFileNm("P1", "", 2))
+        Assert.Equal(CommonUtils.P_strFunctionIdIAA01 & "_Error_20190102030405_P1_003.xml", CommonUtils.P_StrErrorFileNm("P1", "20190102030405", 2))
     End Sub
 
     <Fact>
