@@ -658,11 +658,13 @@ Public Class CommonXMLFileDORTELOR
             xmlReaderSet = New Xml.XmlReaderSettings()
             xmlReaderSet.DtdProcessing = System.Xml.DtdProcessing.Ignore
 
-            setFiles.Schemas.Add(Nothing, Xml.XmlReader.Create(CommonUtils.P_strDataPath & "xmldsig-core-schema.xsd", xmlReaderSet))
+            Using xsdReader As XmlReader = Xml.XmlReader.Create(CommonUtils.P_strDataPath & "xmldsig-core-schema.xsd", xmlReaderSet)
+                setFiles.Schemas.Add(Nothing, xsdReader)
+            End Using
 
             setFiles.ValidationType = System.Xml.ValidationType.Schema
 
-            setFiles.ValidationFlags = CInt(CStr(Xml.Schema.XmlSchemaValidationFlags.ProcessInlineSchema) & CStr(Xml.Schema.XmlSchemaValidationFlags.ReportValidationWarnings))
+            setFiles.ValidationFlags = Xml.Schema.XmlSchemaValidationFlags.ProcessInlineSchema Or Xml.Schema.XmlSchemaValidationFlags.ReportValidationWarnings
 
             setFiles.IgnoreComments = True
             setFiles.IgnoreWhitespace = True
@@ -699,6 +701,9 @@ Public Class CommonXMLFileDORTELOR
         Dim str As String
 
         str = e.Message
+        If e.Severity = Xml.Schema.XmlSeverityType.Error Then
+            Throw e.Exception
+        End If
     End Sub
     '--------------------------------------------------------------------------------------------------
     '<<MSDSplus変換処理>>
@@ -1120,6 +1125,8 @@ Public Class CommonXMLFileDORTELOR
                 For Each objEle In xmlDocNodeList
 
                     drRead = dtbRead.NewIngredientInfoDataTableRow
+                    CasNo = String.Empty
+                    ItemName = String.Empty
 
                     xmlNodeListIngredientinfo = objEle.GetElementsByTagName(C_SUB_CLASS_043)
                     If xmlNodeListIngredientinfo.Count = 1 Then
@@ -1216,6 +1223,10 @@ Public Class CommonXMLFileDORTELOR
             CommonUtils.errorContent = ex
             strMsg = "CE10001"
             Return False
+        Finally
+            If sqlite0 IsNot Nothing Then
+                sqlite0.subCloseDB()
+            End If
         End Try
 
         CommonLog.Loggers.Out.Info("funcblnGetXmlElementData(XmlDocument,DataTable,String) end Return =" & True)
@@ -1248,12 +1259,13 @@ Public Class CommonXMLFileDORTELOR
         CommonLog.Loggers.Out.Info("funcblnWriteXml(String,struBaseInfo,struClientInfo,struConfirmerInfo,struPublisherInfo,DataTable,DataTable,String) start")
         Dim bnRet As Boolean = False
 
+        Dim xtw As XmlTextWriter = Nothing
         Try
 
 
             Dim ecd As Encoding = New UTF8Encoding(False)
 
-            Dim xtw As XmlTextWriter = New XmlTextWriter(strXmlPath, ecd)
+            xtw = New XmlTextWriter(strXmlPath, ecd)
 
             '基本情報設定
 
@@ -1311,6 +1323,9 @@ Public Class CommonXMLFileDORTELOR
             strMsg = "CE00159"
             Return False
         Finally
+            If xtw IsNot Nothing Then
+                xtw.Close()
+            End If
             CommonLog.Loggers.Out.Info("funcblnWriteXml(String,struBaseInfo,struClientInfo,struConfirmerInfo,struPublisherInfo,DataTable,DataTable,String) end Return =" & bnRet)
         End Try
         Return bnRet
@@ -2867,6 +2882,9 @@ Public Class CommonXMLFileDORTELOR
             strMsg = "CE00159"
             Return False
         Finally
+            If sqlite0 IsNot Nothing Then
+                sqlite0.subCloseDB()
+            End If
             CommonLog.Loggers.Out.Info("funcGetToolIDInfo(String,String) end Return =" & bnRet)
         End Try
 
@@ -3619,6 +3637,9 @@ Public Class CommonXMLFileDORTELOR
             Return False
         Finally
 
+            If sqlite0 IsNot Nothing Then
+                sqlite0.subCloseDB()
+            End If
             CommonLog.Loggers.Out.Info("funcblnGetElementInfo(String,DataTable,String) end Return =" & bnRet)
         End Try
 
