@@ -53,10 +53,9 @@ Partial Public Class CommonXMLFileIAA
             strMode = xmlReader.GetAttribute(C_TAB_MODE)
 
             '依頼者情報入力フラグ
-            If C_FLG_DISTRIBUTE.Equals(strMode) OrElse String.IsNullOrEmpty(strMode.Trim()) Then
-                ' If the mode attribute is absent, strMode is Nothing and Trim throws, so the
-                ' whole read fails with AE00198. A mode that matches neither constant leaves the
-                ' flag as subNew set it.
+            If C_FLG_DISTRIBUTE.Equals(strMode) OrElse strMode Is Nothing OrElse String.IsNullOrEmpty(strMode.Trim()) Then
+                ' If the mode attribute is absent or blank, the flag is set to "0". A mode that
+                ' matches neither constant leaves the flag as subNew set it.
                 struBase.依頼者情報入力フラグ = "0"
             ElseIf C_FLG_REQUESTREPLY.Equals(strMode) Then
                 struBase.依頼者情報入力フラグ = "1"
