@@ -262,10 +262,10 @@ Partial Public Class CommonXMLFileIAA
                                 '使用区分ノードを取得する
                                 nodeLsElementUseList = nodeSubstanceList.SelectNodes("ns:Exemptions", NamespaceMgr)
 
-                                ' Exemptions are read only when a substance has two or more
-                                ' Exemptions nodes. With zero or one, the ELV/RoHS fields stay
+                                ' Exemptions are read only when a substance has one or more
+                                ' Exemptions nodes. With none, the ELV/RoHS fields stay
                                 ' blank and the flag is set.
-                                If nodeLsElementUseList.Count > 1 Then
+                                If nodeLsElementUseList.Count > 0 Then
 
                                     For Each nodeUse As XmlNode In nodeLsElementUseList
 
@@ -345,7 +345,7 @@ Partial Public Class CommonXMLFileIAA
                 End With
             Next
 
-            ' When the whole file gives exactly one row and some substance had at most one
+            ' When the whole file gives exactly one row and some substance had no
             ' Exemptions node, that row is replaced by a default row numbered 1/1/1. With two or
             ' more rows the flag has no effect.
             If dtbElementTemp.Rows.Count = 1 Then
