@@ -890,6 +890,10 @@ Partial Public Class CommonXMLFileIAA
             ' Unlike the other functions here, errors are rethrown rather than returned as
             ' False.
             Throw ex
+        Finally
+            If objDB IsNot Nothing Then
+                objDB.subCloseDB()
+            End If
         End Try
 
         funcstrJudgeYN = strJudge
