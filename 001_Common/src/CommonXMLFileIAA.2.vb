@@ -93,9 +93,9 @@ Partial Public Class CommonXMLFileIAA
             dtbErrInfo = New CommonDataSet.ErrorDataTableDataTable()
 
             'Extよりチェック
-            If Not ".xml".Equals(System.IO.Path.GetExtension(strXmlPath)) Then
-                ' The extension check is ordinal and case-sensitive, so "a.XML" is rejected with
-                ' the same code as an unreadable file.
+            If Not ".xml".Equals(System.IO.Path.GetExtension(strXmlPath), System.StringComparison.OrdinalIgnoreCase) Then
+                ' The extension check is ordinal and case-insensitive, so "a.XML" is accepted; any
+                ' other extension is rejected with the same code as an unreadable file.
                 strErrMsg = "AE10008"
                 Return False
             End If
