@@ -588,7 +588,7 @@ Partial Public Class CommonXMLFileIAA
 
                 If stArrying.Length > 0 AndAlso C_LINECODE_700.Equals(stArrying(0)) Then
                     '化合物規制情報
-                    If Not dttUseParts Is Nothing OrElse dttUseParts.Rows.Count > 0 Then
+                    If Not dttUseParts Is Nothing AndAlso dttUseParts.Rows.Count > 0 Then
 
                         '1.CAS No
 
@@ -624,7 +624,7 @@ Partial Public Class CommonXMLFileIAA
                         End If
 
                         ' This ties the compound to the most recent 600 row. For example, after
-                        ' three 600 rows it is 2. Before any 600 row it is -1.
+                        ' three 600 rows it is 2. A 700 line before any 600 row is skipped.
                         dtrSubstance.使用用途単位行 = dttUseParts.Rows.Count - 1
                         dttSubstance.Rows.Add(dtrSubstance.ItemArray)
 
