@@ -90,12 +90,12 @@ Partial Public Class CommonXMLFileIAA
                                                                 xmlNm)(0)
             ' Clears the template's direct SubstanceGroup and Substance children of Product, so
             ' the saved file holds only entries written by this call.
-            For Each xmlNode As XmlNode In xmlNodeList
+            For Each xmlNode As XmlNode In xmlNodeList.Cast(Of XmlNode)().ToList()
                 xmlProductNode.RemoveChild(xmlNode)
             Next
             xmlSubstancNodes = xmlProductNode.SelectNodes("ns:Substance",
              xmlNm)
-            For Each xmlNode As XmlNode In xmlSubstancNodes
+            For Each xmlNode As XmlNode In xmlSubstancNodes.Cast(Of XmlNode)().ToList()
                 xmlProductNode.RemoveChild(xmlNode)
             Next
 
@@ -146,9 +146,9 @@ Partial Public Class CommonXMLFileIAA
                 'Threshold
                 xmlThresholdNode = xmlDoc.CreateElement(C_TAB_THRESHOLD,
                                                         strUrl)
-                xmlSubstanceNode.SetAttribute(C_TAB_ABOVELEVEL,
+                xmlThresholdNode.SetAttribute(C_TAB_ABOVELEVEL,
                                                           C_VALUE_FALSE)
-                xmlSubstanceNode.SetAttribute(C_TAB_REPORTAPP,
+                xmlThresholdNode.SetAttribute(C_TAB_REPORTAPP,
                                               String.Empty)
                 xmlThresholdNode.SetAttribute(C_TAB_REPORTTHRESHOLD,
                                               String.Empty)
@@ -203,9 +203,9 @@ Partial Public Class CommonXMLFileIAA
                 'Threshold
                 xmlThresholdNode = xmlDoc.CreateElement(C_TAB_THRESHOLD,
                                                         strUrl)
-                xmlSubstanceGroupNode.SetAttribute(C_TAB_ABOVELEVEL,
+                xmlThresholdNode.SetAttribute(C_TAB_ABOVELEVEL,
                                                    C_VALUE_FALSE)
-                xmlSubstanceGroupNode.SetAttribute(C_TAB_REPORTAPP,
+                xmlThresholdNode.SetAttribute(C_TAB_REPORTAPP,
                                                    String.Empty)
                 xmlThresholdNode.SetAttribute(C_TAB_REPORTTHRESHOLD,
                                               String.Empty)
@@ -366,6 +366,9 @@ Partial Public Class CommonXMLFileIAA
                                         ' exactly one hyphen. For example "ABC-1" gives "ABC" and
                                         ' "1". A code with no hyphen or with more than one skips
                                         ' both lookups.
+                                        strVarSubstanceGroupReportableApplication = String.Empty
+                                        strVarSubstanceGroupReportableApplicationDescription = String.Empty
+                                        strVarSubstanceGroupReportableApplicationRegulationVer = String.Empty
                                         Dim arrRegulationNo() As String = ExemptionContent.Split("-")
                                         If arrRegulationNo.Length = 2 Then
                                             strOrganizationName = arrRegulationNo(0)
@@ -594,6 +597,9 @@ Partial Public Class CommonXMLFileIAA
                                                                                 strUrl)
                                         xmlUniqueIDNode = xmlDoc.CreateElement(C_TAB_UNIQUEID,
                                                                        strUrl)
+                                        strVarSubstanceGroupReportableApplication = String.Empty
+                                        strVarSubstanceGroupReportableApplicationDescription = String.Empty
+                                        strVarSubstanceGroupReportableApplicationRegulationVer = String.Empty
                                         Dim arrRegulationNo() As String = ExemptionSubstancContent.Split("-")
                                         If arrRegulationNo.Length = 2 Then
                                             strOrganizationName = arrRegulationNo(0)
