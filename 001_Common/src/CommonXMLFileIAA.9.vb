@@ -164,8 +164,8 @@ Partial Public Class CommonXMLFileIAA
                 For Each drRowsData As CommonDataSet.RegulationDataTableRow In dtbRegulationData2.Rows
 
 
-                    ' These values are reset once per regulation row only. The exemption loop
-                    ' below does not reset them between entries of the same row.
+                    ' These values are reset once per regulation row. The exemption loop below
+                    ' also resets the identity, description and unique id for each entry.
                     strRegulationAbb = String.Empty
                     strRegulationUseID = String.Empty
                     strRegulationID = String.Empty
@@ -221,6 +221,9 @@ Partial Public Class CommonXMLFileIAA
                                 ' holding one exemption and one unique-id. An empty code gives a
                                 ' single empty entry.
                                 For Each strUse As String In strUseSplit
+                                    strRegulationIUD = String.Empty
+                                    strRegulationUse = String.Empty
+                                    strUnique = String.Empty
                                     wtWriter.WriteStartElement(C_TAB_EXEMPTIONS)
                                     wtWriter.WriteStartElement(C_TAB_EXEMPTION)
                                     ' An entry is used only when it splits into exactly two parts
@@ -409,6 +412,9 @@ Partial Public Class CommonXMLFileIAA
                             strUseSplit = strRegUseCd.Split(CChar(","))
                             If strUseSplit.Length > 0 Then
                                 For Each strUse As String In strUseSplit
+                                    strRegulationIUD = String.Empty
+                                    strRegulationUse = String.Empty
+                                    strUnique = String.Empty
                                     wtWriter.WriteStartElement(C_TAB_EXEMPTIONS)
                                     wtWriter.WriteStartElement(C_TAB_EXEMPTION)
                                     strSetInfoArray = strUse.Split(CChar("-"))
@@ -604,7 +610,7 @@ Partial Public Class CommonXMLFileIAA
             xmlProductPartElements = xmlProductElements(0).SelectNodes("ns:ProductPart", objNamespaceManager)
 
             '既に設定されていた分析元素情報を全件削除
-            For Each nodChild As XmlNode In xmlProductPartElements
+            For Each nodChild As XmlNode In xmlProductPartElements.Cast(Of XmlNode)().ToList()
                 ' Every existing ProductPart under the first Product is removed before rebuilding,
                 ' so the saved file holds only the parts built from dtbElementData.
                 objProductElement.RemoveChild(nodChild)
