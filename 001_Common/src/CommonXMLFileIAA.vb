@@ -555,7 +555,9 @@ Partial Public Class CommonXMLFileIAA
             ' The default DtdProcessing.Prohibit throws on any DOCTYPE. Ignore lets a schema file
             ' that declares one be read, without applying the DTD.
             xmlResolverSettings.DtdProcessing = DtdProcessing.Ignore
-            xmlReadSettings.Schemas.Add(Nothing, XmlReader.Create(CommonUtils.P_strDataPath & "xmldsig-core-schema.xsd", xmlResolverSettings))
+            Using xmlSchemaReader As XmlReader = XmlReader.Create(CommonUtils.P_strDataPath & "xmldsig-core-schema.xsd", xmlResolverSettings)
+                xmlReadSettings.Schemas.Add(Nothing, xmlSchemaReader)
+            End Using
 
             ' Without ValidationType.Schema the reader only checks well-formedness, and the schema
             ' set above is never used.
