@@ -36,6 +36,9 @@ Public Class SQLiteDBHelper
             ' one statement runs at a time.
             sqliteCommand = sqliteConnection.CreateCommand()
         Catch ex As Exception
+            If sqliteConnection IsNot Nothing Then
+                sqliteConnection.Dispose()
+            End If
             Throw ex
         End Try
     End Sub
@@ -94,9 +97,10 @@ Public Class SQLiteDBHelper
             sqliteCommand.CommandText = strSql
             Loggers.Out().Debug(strSql)
 
+            sqliteCommand.Parameters.Clear()
             If Not IsNothing(parametersSqlite) Then
                 For iCntI As Integer = 0 To parametersSqlite.Count - 1
-                    Loggers.Out().Debug(parametersSqlite(iCntI).ParameterName & ":" & parametersSqlite(iCntI).Value.ToString)
+                    Loggers.Out().Debug(parametersSqlite(iCntI).ParameterName & ":" & Convert.ToString(parametersSqlite(iCntI).Value))
                 Next
                 sqliteCommand.Parameters.AddRange(parametersSqlite)
             End If
@@ -121,9 +125,10 @@ Public Class SQLiteDBHelper
             sqliteCommand.CommandText = strSql
             Loggers.Out().Debug(strSql)
 
+            sqliteCommand.Parameters.Clear()
             If parametersSqlite IsNot Nothing Then
                 For iCntI As Integer = 0 To parametersSqlite.Count - 1
-                    Loggers.Out().Debug(parametersSqlite(iCntI).ParameterName & ":" & parametersSqlite(iCntI).Value.ToString)
+                    Loggers.Out().Debug(parametersSqlite(iCntI).ParameterName & ":" & Convert.ToString(parametersSqlite(iCntI).Value))
                 Next
                 sqliteCommand.Parameters.AddRange(parametersSqlite)
             End If
