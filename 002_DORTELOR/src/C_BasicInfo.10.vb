@@ -460,7 +460,7 @@ Partial Public Class C_BasicInfo
             End If
 
             'ČŐw‚ľ®ł˛4é˙ŐŻ›§ťXˇšÔ[†’A‚˘áł“I.’†—‚Ě‚Ý
-            If intChkFlg <> 2 AndAlso String.IsNullOrEmpty(CType(BasicSpread_Sheet.Cells(i, 14).Value, String)) AndAlso strVer.CompareTo(CType(BasicSpread_Sheet.Cells(i, 14).Value, String)) > 0 Then
+            If intChkFlg <> 2 AndAlso Not String.IsNullOrEmpty(CType(BasicSpread_Sheet.Cells(i, 14).Value, String)) AndAlso strVer.CompareTo(CType(BasicSpread_Sheet.Cells(i, 14).Value, String)) > 0 Then
 
                 'ŹîĹńEčł¶óľ˙Eźh›ôŹîĹńˆ—
                 CommonUtils.P_SubSetMsg("CW00002", strFormName, (i + 1).ToString(), CType(BasicSpread_Sheet.ColumnHeader.Cells(0, 14).Value, String), dtError)
