@@ -187,6 +187,7 @@ Partial Public Class C_BasicInfo
       dtbKanriTaio.Rows.Add(drKanriTaio.Item(0))
 
       '制御物質（付加情報）
+      drKanriTaio.Item(0) = DBNull.Value
       drKanriTaioDB = dtbTemp.Select("REGULATION_ID = '" & P_strRegulation_Type_02 & "'")
       If drKanriTaioDB.Count > 0 Then
         drKanriTaio.Item(0) = CType(drKanriTaioDB(0).Item(C_DB_REGULATION_VER), String)
@@ -194,6 +195,7 @@ Partial Public Class C_BasicInfo
       dtbKanriTaio.Rows.Add(drKanriTaio.Item(0))
 
       '含有報告物質
+      drKanriTaio.Item(0) = DBNull.Value
       drKanriTaioDB = dtbTemp.Select("REGULATION_ID = '" & P_strRegulation_Type_03 & "'")
       If drKanriTaioDB.Count > 0 Then
         drKanriTaio.Item(0) = CType(drKanriTaioDB(0).Item(C_DB_REGULATION_VER), String)
@@ -201,6 +203,7 @@ Partial Public Class C_BasicInfo
       dtbKanriTaio.Rows.Add(drKanriTaio.Item(0))
 
       '含有化学物質管理促進法
+      drKanriTaio.Item(0) = DBNull.Value
       drKanriTaioDB = dtbTemp.Select("REGULATION_ID = '" & P_strRegulation_Type_04 & "'")
       If drKanriTaioDB.Count > 0 Then
         drKanriTaio.Item(0) = CType(drKanriTaioDB(0).Item(C_DB_REGULATION_VER), String)
@@ -208,6 +211,7 @@ Partial Public Class C_BasicInfo
       dtbKanriTaio.Rows.Add(drKanriTaio.Item(0))
 
       '含有RoHS対象物質
+      drKanriTaio.Item(0) = DBNull.Value
       drKanriTaioDB = dtbTemp.Select("REGULATION_ID = '" & P_strRegulation_Type_05 & "'")
       If drKanriTaioDB.Count > 0 Then
         drKanriTaio.Item(0) = CType(drKanriTaioDB(0).Item(C_DB_REGULATION_VER), String)
@@ -215,6 +219,7 @@ Partial Public Class C_BasicInfo
       dtbKanriTaio.Rows.Add(drKanriTaio.Item(0))
 
       '含有電池規制物質
+      drKanriTaio.Item(0) = DBNull.Value
       drKanriTaioDB = dtbTemp.Select("REGULATION_ID = '" & P_strRegulation_Type_06 & "'")
       If drKanriTaioDB.Count > 0 Then
         drKanriTaio.Item(0) = CType(drKanriTaioDB(0).Item(C_DB_REGULATION_VER), String)
@@ -222,6 +227,7 @@ Partial Public Class C_BasicInfo
       dtbKanriTaio.Rows.Add(drKanriTaio.Item(0))
 
       '含有用途情報物質
+      drKanriTaio.Item(0) = DBNull.Value
       drKanriTaioDB = dtbTemp.Select("REGULATION_ID = '" & P_strRegulation_Type_07 & "'")
       If drKanriTaioDB.Count > 0 Then
         drKanriTaio.Item(0) = CType(drKanriTaioDB(0).Item(C_DB_REGULATION_VER), String)
@@ -229,6 +235,7 @@ Partial Public Class C_BasicInfo
       dtbKanriTaio.Rows.Add(drKanriTaio.Item(0))
 
       '含有有害大気汚染物質
+      drKanriTaio.Item(0) = DBNull.Value
       drKanriTaioDB = dtbTemp.Select("REGULATION_ID = '" & P_strRegulation_Type_08 & "'")
       If drKanriTaioDB.Count > 0 Then
         drKanriTaio.Item(0) = CType(drKanriTaioDB(0).Item(C_DB_REGULATION_VER), String)
@@ -236,6 +243,7 @@ Partial Public Class C_BasicInfo
       dtbKanriTaio.Rows.Add(drKanriTaio.Item(0))
 
       '含有管理化学物質
+      drKanriTaio.Item(0) = DBNull.Value
       drKanriTaioDB = dtbTemp.Select("REGULATION_ID = '" & P_strRegulation_Type_09 & "'")
       If drKanriTaioDB.Count > 0 Then
         drKanriTaio.Item(0) = CType(drKanriTaioDB(0).Item(C_DB_REGULATION_VER), String)
