@@ -238,7 +238,7 @@ Partial Public Class C_BasicInfo
                         ' Status "2" marks the row as saved to a new environment. The new-request
                         ' output writes "3" instead.
                         BasicSpread_Sheet.Cells(intRowsCount, 18).Value = "2"
-                        BasicSpread_Sheet.Cells(intRowsCount, 14).Value = CommonUtils.P_getConsolidatedVersion(strVer, CommonUtils.P_substanceCurVersion, BasicSpread_Sheet.Cells(intRowNo, 17).Value)
+                        BasicSpread_Sheet.Cells(intRowsCount, 14).Value = CommonUtils.P_getConsolidatedVersion(strVer, CommonUtils.P_substanceCurVersion, BasicSpread_Sheet.Cells(intRowsCount, 17).Value)
                         ' The column's default colour is restored, dropping any highlight on the
                         ' version cell.
                         BasicSpread_Sheet.Cells(intRowsCount, 14).BackColor = BasicSpread_Sheet.Columns(14).BackColor
@@ -454,7 +454,7 @@ Partial Public Class C_BasicInfo
                             BasicSpread_Sheet.Cells(intRowsCount, 12).Value = funcOutputInfo("3")
                             ' Status "3" marks the row as output as a new request.
                             BasicSpread_Sheet.Cells(intRowsCount, 18).Value = "3"
-                            BasicSpread_Sheet.Cells(intRowsCount, 14).Value = CommonUtils.P_getConsolidatedVersion(strVer, CommonUtils.P_substanceCurVersion, BasicSpread_Sheet.Cells(intRowNo, 17).Value)
+                            BasicSpread_Sheet.Cells(intRowsCount, 14).Value = CommonUtils.P_getConsolidatedVersion(strVer, CommonUtils.P_substanceCurVersion, BasicSpread_Sheet.Cells(intRowsCount, 17).Value)
                             BasicSpread_Sheet.Cells(intRowsCount, 14).BackColor = BasicSpread_Sheet.Columns(14).BackColor
                         End If
                     Next
