@@ -123,13 +123,19 @@ Partial Public Class C_BasicInfo
                     End If
                 End If
 
+                If funcVerChk(drCreateCnt.統合バージョン, strVer) = 1 Then
+                    '統合バージョンが装置のシステムバージョンより上のとき
+                    CommonUtils.P_FuncMsgDisp("CE00042")
+                    Exit Sub
+                End If
+
                 Call subSetProductFromXML(drCreateCnt, intTargetRow, False)
 
                 Dim strBeforeProductNm As String
                 Dim strAfterProductNm As String
                 Dim strCopyAfterPath As String
 
-                strBeforeProductNm = CType(BasicSpread_Sheet.Cells(0, 4).Value, String)
+                strBeforeProductNm = CType(BasicSpread_Sheet.Cells(intTargetRow, 4).Value, String)
                 ' The row number passed is one-based, the same numbering the warning rows use.
                 strAfterProductNm = CommonUtils.P_StrRealTempFileNm(CommonUtils.P_StrProductAfterNm(strBeforeProductNm), intTargetRow + 1)
                 strCopyAfterPath = System.IO.Path.Combine(ComCConstDORTELOR.P_strTempPath, strAfterProductNm)
@@ -261,7 +267,7 @@ Partial Public Class C_BasicInfo
                     Dim strBeforeProductNm As String
                     Dim strAfterProductNm As String
 
-                    strBeforeProductNm = CType(BasicSpread_Sheet.Cells(0, 4).Value, String)
+                    strBeforeProductNm = CType(BasicSpread_Sheet.Cells(intTargetRow, 4).Value, String)
                     strAfterProductNm = CommonUtils.P_StrRealTempFileNm(CommonUtils.P_StrProductAfterNm(strBeforeProductNm), intTargetRow + 1)
 
 
