@@ -215,12 +215,12 @@ Partial Public Class C_BasicInfo
         End If
 
         '国によって必須でないため共通チェックへ変更
-        If blnChkAppFlg Then
-            If Not CommonUtils.P_FuncTrussNumChk(cPublishAuthorizerInfo.txt_P_Address_L.Text, 32) Then
-                CommonUtils.P_SubSetMsg("CE00081", strPFormName, "-", cPublishAuthorizerInfo.lbl_P_Address.Text + strlblLocal, dtError)
-                CommonUtils.P_SubSetErrorColor(cPublishAuthorizerInfo.txt_P_Address_L)
-            End If
+        If Not CommonUtils.P_FuncTrussNumChk(cPublishAuthorizerInfo.txt_P_Address_L.Text, 32) Then
+            CommonUtils.P_SubSetMsg("CE00081", strPFormName, "-", cPublishAuthorizerInfo.lbl_P_Address.Text + strlblLocal, dtError)
+            CommonUtils.P_SubSetErrorColor(cPublishAuthorizerInfo.txt_P_Address_L)
+        End If
 
+        If blnChkAppFlg Then
             '---所属部署名---
             If Not CommonUtils.P_FuncNullChk(cPublishAuthorizerInfo.txt_A_DepartmentName_E.Text) Then
                 ' Authorizer message codes differ from the publisher's codes for the same field
