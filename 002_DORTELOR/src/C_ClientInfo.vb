@@ -795,8 +795,8 @@ Public Class C_ClientInfo
                 Exit Sub
             End If
 
-            ' If no country is selected, SelectedValue.ToString in the country write throws. The
-            ' catch then shows CE00159, and only the keys written before it are in the file.
+            ' If no country is selected, the country is written as an empty value and the later
+            ' keys are still written.
             Dim strKeyInfoData As String = String.Empty
             Dim strIniDateFilePath As String = String.Empty
 
@@ -845,7 +845,7 @@ Public Class C_ClientInfo
             '郵便番号:をiniファイルに書き込み
             CommonUtils.P_FunclngWriterIni(C_C_C_DEVELOPSFORM, C_POSTALNO, strIniDateFilePath, txt_C_PostalNo.Text)
             '国:をiniファイルに書き込み
-            CommonUtils.P_FunclngWriterIni(C_C_C_DEVELOPSFORM, C_COUNTRY, strIniDateFilePath, pul_C_Country.SelectedValue.ToString)
+            CommonUtils.P_FunclngWriterIni(C_C_C_DEVELOPSFORM, C_COUNTRY, strIniDateFilePath, Convert.ToString(pul_C_Country.SelectedValue))
             '都道府県(英):をiniファイルに書き込み
             CommonUtils.P_FunclngWriterIni(C_C_C_DEVELOPSFORM, C_PREFECTURES_E, strIniDateFilePath, txt_C_Prefectures_E.Text)
             '都道府県(現地語):をiniファイルに書き込み
@@ -861,7 +861,7 @@ Public Class C_ClientInfo
 
 
         Catch ex As Exception
-            ' Any failure here, including a missing country, is logged and shown as CE00159. The
+            ' Any failure here is logged and shown as CE00159. The
             ' part of the file already written stays.
             CommonLog.Loggers.Out.Error(ex.ToString)
             CommonUtils.errorContent = ex
@@ -1011,14 +1011,16 @@ Public Class C_ClientInfo
         Try
             ' The close box never disposes this form. The close is cancelled and the form is only
             ' hidden, so the same instance and its field values live on for the next Show.
-            e.Cancel = True
-            Me.Hide()
-            ' This puts back the values saved when the screen was last shown or last confirmed
-            ' with OK. Edits made since then are dropped when the user leaves by the close box. It
-            ' runs after Hide, and the hidden branch of VisibleChanged does not take a new copy,
-            ' so the copy still holds the older values.
-            subReflect()
-            Owner.BringToFront()
+            If e.CloseReason = CloseReason.UserClosing Then
+                e.Cancel = True
+                Me.Hide()
+                ' This puts back the values saved when the screen was last shown or last confirmed
+                ' with OK. Edits made since then are dropped when the user leaves by the close box. It
+                ' runs after Hide, and the hidden branch of VisibleChanged does not take a new copy,
+                ' so the copy still holds the older values.
+                subReflect()
+                Owner.BringToFront()
+            End If
 
         Catch ex As Exception
             CommonLog.Loggers.Out.Error(ex.ToString)
@@ -1316,8 +1318,7 @@ Public Class C_ClientInfo
                 .電話番号 = txt_C_TelNo.Text
                 .内線番号 = txt_C_ExtensionNo.Text
                 .郵便番号 = txt_C_PostalNo.Text
-                ' With no country selected, CStr gives Nothing instead of throwing. The register
-                ' handler's ToString does not have this protection.
+                ' With no country selected, CStr gives Nothing instead of throwing.
                 .国 = CStr(pul_C_Country.SelectedValue)
                 .都道府県_E = txt_C_Prefectures_E.Text
                 .都道府県_L = txt_C_Prefectures_L.Text
