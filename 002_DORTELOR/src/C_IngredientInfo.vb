@@ -507,7 +507,12 @@ Public Class C_IngredientInfo
                     End If
                 Next
                 P_strDeclarationSubstanceM = CStr(pul_DeclarationSubstanceM.SelectedValue)
-                CommonXMLFileDORTELOR.funcblnSetElementInfo(_strXMLpath, ingredient, String.Empty)
+                Dim strMsg As String = String.Empty
+                If Not CommonXMLFileDORTELOR.funcblnSetElementInfo(_strXMLpath, ingredient, strMsg) Then
+                    txt_DecisionTime.Text = String.Empty
+                    CommonUtils.P_FuncMsgDisp(strMsg)
+                    Exit Sub
+                End If
                 ' The state becomes "1" only after the XML write, and the grid is then locked.
                 ' P_strDeclarationSubstanceM was set before the write in this branch.
                 _strInputState = C_INPUT_DECIDE
@@ -1411,6 +1416,7 @@ Public Class C_IngredientInfo
                         Dim dtData As New DataTable
 
                         oSQLite.subExecuteDataTable(C_MSTGET_SQL, Nothing, dtData)
+                        oSQLite.subCloseDB()
                         Dim drSelected() As DataRow = dtData.Select("CAS番号 = '" & strCAS.Replace("'", "''") & "'")
                         If drSelected.Length <> 0 Then
                             strHeaderT = String.Empty
@@ -2110,7 +2116,7 @@ Public Class C_IngredientInfo
                     'Check  - 「コメント」欄に半角@文字が入力されていた場合のチェック
                     If strContent.Contains(C_CHAR_AT) Then
                         strHeaderT = String.Empty
-                        strHeaderT = funcstrGetHeaderCellText(0, C_TITLE_COMMENT)
+                        strHeaderT = funcstrGetHeaderCellText(1, C_TITLE_COMMENT)
                         CommonUtils.P_SubSetMsg("CE00162", strFormName, (intRow + 1).ToString, strHeaderT, pdtError)
                         CommonUtils.P_SubSetErrorColor(IngredientSpread_Sheet, intRow, C_TITLE_COMMENT, False)
                     End If
