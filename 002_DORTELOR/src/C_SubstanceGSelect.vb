@@ -462,7 +462,7 @@ Public Class C_SubstanceGSelect
             ' 言語情報を切り換える
             dtbRtn = funcdtbChange(dtbResult)
             ' dtbの件数をチェック
-            If dtbRtn.Rows.Count - 1 = 0 Then
+            If dtbRtn.Rows.Count = 0 Then
                 Exit Sub
             End If
             ' 絞込み条件がなし
@@ -472,6 +472,7 @@ Public Class C_SubstanceGSelect
                     .DataSource = dtbRtn
                     .CurrentCell = .Rows(0).Cells(enmselt.CAS)
                 End With
+                subDataGridView_SelectionChanged(sender, e)
                 ' 絞込み条件がある
             Else
 
