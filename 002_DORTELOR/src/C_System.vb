@@ -193,9 +193,9 @@ Public Class C_System
             SystemInfoSheet.Cells(10, 1).Value = "chemSHERPA-C1.06.00"
 
             'インストール先のパス
-            SystemInfoSheet.Cells(5, 1).Value = IO.Directory.GetCurrentDirectory()
+            SystemInfoSheet.Cells(5, 1).Value = Windows.Forms.Application.StartupPath
             'パスの長さをカウント
-            SystemInfoSheet.Cells(6, 1).Value = IO.Directory.GetCurrentDirectory.Length()
+            SystemInfoSheet.Cells(6, 1).Value = Windows.Forms.Application.StartupPath.Length()
 
         Catch ex As Exception
             ' Each getter returns "" on its own errors. An exception that escapes here leaves the
@@ -363,11 +363,13 @@ Public Class C_System
 
             sql.subOpenDB()
 
-            Dim params() As SQLite.SQLiteParameter = New SQLite.SQLiteParameter() {}
+            Try
+                Dim params() As SQLite.SQLiteParameter = New SQLite.SQLiteParameter() {}
 
-            sql.subExecuteDataTable(C_GET_VER_SQL, params, dt)
-
-            sql.subCloseDB()
+                sql.subExecuteDataTable(C_GET_VER_SQL, params, dt)
+            Finally
+                sql.subCloseDB()
+            End Try
 
             ' Row 0 always exists because of the MAX query. On an empty table the value is DBNull,
             ' which converts to "".
