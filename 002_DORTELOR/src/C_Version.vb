@@ -163,10 +163,13 @@ Public Class C_Version
             ' A new helper is built for each call, using the shared data path followed by the
             ' database name.
             sqlite.subOpenDB()
-            ' The query has no placeholders, so an empty parameter array is passed.
-            Dim sparam() As System.Data.SQLite.SQLiteParameter = {}
-            sqlite.subExecuteDataTable(C_VERGET_SQL, sparam, dtResults)
-            sqlite.subCloseDB()
+            Try
+                ' The query has no placeholders, so an empty parameter array is passed.
+                Dim sparam() As System.Data.SQLite.SQLiteParameter = {}
+                sqlite.subExecuteDataTable(C_VERGET_SQL, sparam, dtResults)
+            Finally
+                sqlite.subCloseDB()
+            End Try
             Return dtResults
 
         Catch ex As Exception
