@@ -386,24 +386,25 @@ Partial Public Class C_PublishAuthorizerInfo
 
         CommonLog.Loggers.Out.Info("subAClientInfoFormClosing(Object,FormClosingEventArgs) start")
 
-        ' Every close request is cancelled, whatever its reason. The form is only hidden, so its
-        ' field values stay for the next time it is shown.
+        ' A close by the user is cancelled. The form is only hidden, so its field values stay for
+        ' the next time it is shown. A close by the owner or the application goes ahead.
         Try
+            If e.CloseReason = CloseReason.UserClosing Then
+                '閉じる動作をキャンセル
+                e.Cancel = True
 
-            '閉じる動作をキャンセル
-            e.Cancel = True
+                '許諾者入力フォームは非表示になる
+                Me.Hide()
 
-            '許諾者入力フォームは非表示になる
-            Me.Hide()
+                '出版者情報一時保管
+                subReflectPublishInfo()
 
-            '出版者情報一時保管
-            subReflectPublishInfo()
+                '許諾者情報一時保管
+                subReflectAuthorizerInfo()
 
-            '許諾者情報一時保管
-            subReflectAuthorizerInfo()
-
-            '許諾依頼システムの画面をアクティブ化
-            Me.Owner.BringToFront()
+                '許諾依頼システムの画面をアクティブ化
+                Me.Owner.BringToFront()
+            End If
 
         Catch ex As Exception
             CommonLog.Loggers.Out.Error(ex.ToString())
