@@ -166,8 +166,8 @@ Partial Public Class C_BasicInfo
             End If
 
             Dim dirPath As String
-            dirPath = System.IO.Directory.GetCurrentDirectory()
-            ' A working directory longer than 150 characters only gets a warning.
+            dirPath = Windows.Forms.Application.StartupPath
+            ' An installation folder longer than 150 characters only gets a warning.
             If dirPath.Length > 150 Then
                 CommonUtils.P_FuncMsgDisp("CW00032", 0, "")
             End If
