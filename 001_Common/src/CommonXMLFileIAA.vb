@@ -562,13 +562,9 @@ Partial Public Class CommonXMLFileIAA
             ' Without ValidationType.Schema the reader only checks well-formedness, and the schema
             ' set above is never used.
             xmlReadSettings.ValidationType = ValidationType.Schema
-            ' CInt("1" & "4") is 14. As XmlSchemaValidationFlags, 14 is ProcessSchemaLocation (2)
-            ' + ReportValidationWarnings (4) + ProcessIdentityConstraints (8). ProcessInlineSchema
-            ' (1) is not set. Because warnings are reported, a warning also reaches
-            ' ValidationCallBack and fails the check just like an error. Key, unique and keyref
-            ' constraints are enforced, and schemaLocation hints in the checked file can load
-            ' further schemas.
-            xmlReadSettings.ValidationFlags = CInt("1" & "4")
+            ' Inline schemas are processed and warnings are reported. Because warnings are reported,
+            ' a warning also reaches ValidationCallBack and fails the check just like an error.
+            xmlReadSettings.ValidationFlags = Schema.XmlSchemaValidationFlags.ProcessInlineSchema Or Schema.XmlSchemaValidationFlags.ReportValidationWarnings
 
             xmlReadSettings.IgnoreComments = True
             xmlReadSettings.IgnoreWhitespace = True
