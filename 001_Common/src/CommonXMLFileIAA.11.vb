@@ -24,6 +24,7 @@ Partial Public Class CommonXMLFileIAA
         Dim dtbMaerUseList As DataTable
         Dim dtbMaerialList As DataTable
         Dim dtbSettingSql As DataTable
+        Dim mySQLiteDBHelper As SQLiteDBHelper = Nothing
 
         Try
             Dim strMATERIAL_APP_NAME As String = String.Empty '材質名称
@@ -43,7 +44,6 @@ Partial Public Class CommonXMLFileIAA
             ' end, so any early Return or exception leaves dtbElementData untouched.
             dtbElementTemp = New CommonDataSet.IngredientInfoDataTableDataTable
             Dim strIecNamespaceUri As String = String.Empty
-            Dim mySQLiteDBHelper As SQLiteDBHelper = Nothing
             Dim Document As XmlDocument = New XmlDocument
             Dim nodeListProductListNode As New List(Of XmlNode)
             Dim nodeList As XmlNodeList = Nothing
@@ -374,6 +374,9 @@ Partial Public Class CommonXMLFileIAA
             strMsg = "AE00198"
             Return False
         Finally
+            If mySQLiteDBHelper IsNot Nothing Then
+                mySQLiteDBHelper.subCloseDB()
+            End If
             CommonLog.Loggers.Out.Info("funcblnGetElementInfo(strXmlPath,DataTable,String) end Return =" & blnElement)
         End Try
 
