@@ -24,8 +24,12 @@ Public Class MainFileJobsTests
                  For i = 0 To 1
                      SetRow(frm, i, "Name" & i, "P/00" & i, "Maker" & i)
                  Next
+                 ' Each row's version takes its own input status: only row 1 has confirmed ingredients.
+                 Sheet(frm).Cells(1, 17).Value = "1"
                  FileAnswers.Enqueue(shci)
                  Click(frm, "btn_save")
+                 Assert.EndsWith("(SubstanceVer:-)", Cell(frm, 0, 14))
+                 Assert.DoesNotContain("SubstanceVer:-", Cell(frm, 1, 14))
              End Sub)
         Assert.Equal({"DORTELOR01_Temp_#_P_000_001.xml", "DORTELOR01_Temp_#_P_001_002.xml"}, Entries(shci))
         Assert.True(Saw("CI00007"))
@@ -124,6 +128,8 @@ Public Class MainFileJobsTests
         Dim dir = NewDir()
         Dim one = Chem(dir, "P-Q", "2")
         Dim two = Zip(Path.Combine(dir, "two.shci"), Chem(dir, "P-1", "2"), Chem(dir, "P-2", "2"))
+        Dim newer = Path.Combine(dir, "newer.xml")
+        File.WriteAllText(newer, ChemXml("P-N", "2").Replace("@1.00.00""", "@9.00.00"""))
         OnUi(Sub()
                  Click(frm, "btn_CreatedDataQuota")
                  Assert.True(Saw("CE00055"))
@@ -136,12 +142,19 @@ Public Class MainFileJobsTests
                  Click(frm, "btn_CreatedDataQuota")
                  Assert.Equal({"A-1", "P-Q", "RQ-1"}, {Cell(frm, 0, 4), Cell(frm, 1, 4), Cell(frm, 1, 2)})
                  Assert.True(File.Exists(Cell(frm, 1, 15)))
+                 Assert.Contains("P-Q", Path.GetFileName(Cell(frm, 1, 15)))
 
                  FileAnswers.Enqueue(two)
                  Click(frm, "btn_CreatedDataQuota")
                  Assert.Equal("P-Q", Cell(frm, 1, 4))
+
+                 ' A file of a newer integrated version is refused before it touches the row.
+                 FileAnswers.Enqueue(newer)
+                 Click(frm, "btn_CreatedDataQuota")
+                 Assert.Equal("P-Q", Cell(frm, 1, 4))
              End Sub)
         Assert.True(Saw("CE00049"))
+        Assert.True(Saw("CE00042"))
     End Sub
 
     <Fact>
