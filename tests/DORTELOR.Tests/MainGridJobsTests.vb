@@ -117,9 +117,10 @@ Public Class MainGridJobsTests
                  s.Cells(1, 7).Value = "2024-01-01"
                  s.Cells(1, 14).Value = ComCConstDORTELOR.C_HARDCODING_VERSION
                  s.Cells(1, 17).Value = "2"
+                 s.Cells(0, 14).Value = "0.00.01"
                  Click(frm, "btn_ErrChk")
                  Dim found As List(Of String) = ErrorList()
-                 For Each expected As String In {"CE00056@-", "CE00131@-", "CE00030@-", "CE00132@-", "CE00121@1", "CE00122@1", "CE00123@1", "CE00201@2", "CE00036@2", "CE00015@-", "CE00031@-", "CE00032@-", "CE00017@-"}
+                 For Each expected As String In {"CE00056@-", "CE00131@-", "CE00030@-", "CE00132@-", "CE00121@1", "CE00122@1", "CE00123@1", "CE00201@2", "CE00036@2", "CE00015@-", "CE00031@-", "CE00032@-", "CE00017@-", "CW00002@1"}
                      Assert.Contains(expected, found)
                  Next
                  Assert.DoesNotContain("CE00027@2", found)
