@@ -60,7 +60,15 @@ Public Class CommonLibraryTests
         Dim cf As New IAA.struConfirmerInfo : cf.subNew() : cf.承認者名英 = "Ann" : cf.承認日 = "2019-04-02"
         Dim pb As New IAA.struPublisherInfo : pb.subNew() : pb.会社名英 = "ACME" : pb.発行者英 = "Bob" : pb.作成日 = "2019-04-01"
         Dim msg As String = ""
-        Assert.True(IAA.funcblnWriteXml(file, b, c, cf, pb, Product(), Elements(), Regulations(), msg), msg)
+        Dim els = Elements()
+        els(0).ELV_Inapplicability = "1(a)"
+        Assert.True(IAA.funcblnWriteXml(file, b, c, cf, pb, Product(), els, Regulations(), msg), msg)
+        ' A file from another tool may give a substance only the Exemptions node that it uses.
+        Dim doc As New XmlDocument()
+        doc.Load(file)
+        Dim sub1 As XmlNode = doc.GetElementsByTagName("Substance")(0)
+        sub1.RemoveChild(sub1.ChildNodes.Cast(Of XmlNode)().Last(Function(n) n.LocalName = "Exemptions"))
+        doc.Save(file)
 
         Dim b2 As IAA.struBaseInfo, c2 As IAA.struClientInfo, pb2 As IAA.struPublisherInfo, cf2 As IAA.struConfirmerInfo
         Dim p2 As CommonDataSet.ProductDataTableRow = Nothing
@@ -79,6 +87,7 @@ Public Class CommonLibraryTests
         Assert.Equal("G0001", reg(0).規制CAS番号) : Assert.Equal("500", reg(0).規制含有率) : Assert.Equal("Y", reg(0).規制含有判定)
         Assert.Equal(2, el.Rows.Count)
         Assert.Equal("7439-92-1", el(0).CAS番号) : Assert.Equal("Plate", el(0).部品名称) : Assert.Equal("0.05", el(1).含有率)
+        Assert.Equal("1(a)", el(0).EVL用途コード)
         Assert.True(IAA.funcblnSchemaCheck(file), If(CommonUtils.errorContent Is Nothing, "", CommonUtils.errorContent.Message))
     End Sub
 
