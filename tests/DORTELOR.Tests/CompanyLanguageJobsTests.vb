@@ -131,6 +131,11 @@ Public Class CompanyLanguageJobsTests
                          Assert.True(dlg.Visible)
                          Member(dlg, "txt_C_CompanyName_E").Text = "Req Co"
                          Member(dlg, "txt_ClientName_E").Text = "Rita Req"
+                         ' With no country chosen, the keys after the country are still written.
+                         dlg.P_pul_C_Country.SelectedIndex = -1
+                         Member(dlg, "txt_C_Prefectures_E").Text = "Tokyo"
+                         Click(dlg, "btn_C_RegistersForm")
+                         Assert.Contains("C_Prefectures_E=Tokyo", File.ReadAllText(CommonUtils.P_strDataPath & "C_C_DevelopsForm.ini", Text.Encoding.Unicode))
                          dlg.P_pul_C_Country.SelectedValue = "CN"
                          Click(dlg, "btn_C_RegistersForm")
                          Assert.Contains("C_ClientName_E=Rita Req", File.ReadAllText(CommonUtils.P_strDataPath & "C_C_DevelopsForm.ini", Text.Encoding.Unicode))
