@@ -113,7 +113,9 @@ Public Class MainFileJobsTests
                  Assert.Equal({"Paint", "PA_01", "MakerM", "2"}, {Cell(frm, 0, 3), Cell(frm, 0, 4), Cell(frm, 0, 5), Cell(frm, 0, 17)})
                  Assert.Equal("MSDS-REF", Member(frm, "txt_P_ReferenceNo").Text)
                  Assert.Equal("Conv Co", Member(frm, "txt_P_CompanyName_E").Text)
+                 ' The second substance has no CAS number and keeps its own name.
                  Assert.Contains("7439-92-1", File.ReadAllText(Cell(frm, 0, 15)))
+                 Assert.Contains("Resin", File.ReadAllText(Cell(frm, 0, 15)))
 
                  FileAnswers.Enqueue(old)
                  Click(frm, "mem_AddMSDSplusScheme")
@@ -322,6 +324,7 @@ Public Class MainFileJobsTests
             "<KJA036>" & p("KJE237", "QA") & p("KJE239", "03-1234-5678") & p("KJE241", "qa@example.com") & "</KJA036>" &
             "<KJA042>" & p("KJE101", "MakerM") & p("KJE265", "Paint") & p("KJE264", "PA/01") & p("KJE271", "L1") & "</KJA042>" &
             "<KJA043><EDK043-001>" & p("KJE273", "7439-92-1") & p("KJE272", "Lead") & p("KJE274", "1000") & p("KJE275", "c") & "</EDK043-001></KJA043>" &
+            "<KJA043><EDK043-001>" & p("KJE272", "Resin") & p("KJE274", "500") & "</EDK043-001></KJA043>" &
             "</MSDSplus>"
     End Function
 End Class
