@@ -1,6 +1,6 @@
 /*
  * Stand-in for the Windows DLL kernel32: GetPrivateProfileStringW and WritePrivateProfileStringW,
- * the only kernel32 functions the program declares (001_Common/src/CommonUtils.vb).
+ * the only kernel32 functions the program declares (Common/src/CommonUtils.vb).
  *
  * Mono on Linux marshals the strings of those `Declare Auto` statements as UTF-8 char*, and copies
  * what is written into the lpReturnedString buffer back into the VB string. So these functions work
