@@ -147,11 +147,7 @@ Partial Public Class C_BasicInfo
                 BasicSpread_Sheet.Cells(intTargetRow, 15).Value = strCopyAfterPath
 
                 'メッセージを表示する
-                If funcVerChk(drCreateCnt.統合バージョン, strVer) = 1 Then
-                    '統合バージョンが装置のシステムバージョンより上のとき
-                    CommonUtils.P_FuncMsgDisp("CE00042")
-                    Exit Sub
-                ElseIf funcVerChk(drCreateCnt.統合バージョン, strVer) = -1 Then
+                If funcVerChk(drCreateCnt.統合バージョン, strVer) = -1 Then
                     ' A file with an older integrated version is still imported. It only adds a
                     ' CW00033 row to the error list and colours column 14, which stays hidden
                     ' unless the second detail checkbox is on.
