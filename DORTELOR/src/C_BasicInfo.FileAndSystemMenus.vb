@@ -708,6 +708,13 @@ Partial Public Class C_BasicInfo
                 End If
                 '項目3.0 20190426 To Be No.SCM3-67 end
 
+                ' 統合情報のバージョンがシステムのバージョンより大きい場合
+                If funcVerChk(drProduct.統合バージョン, strVer) = 1 Then
+                    'CE00042
+                    Call P_FuncMsgDisp(C_MSGID_CE00042, 0, "")
+                    Exit Sub
+                End If
+
                 '項目3.0 20190426 To Be No.SCM3-70 start
                 Call subSetProductFromXML(drProduct, intProductLastRowIndex + 1, True)
                 '項目3.0 20190426 To Be No.SCM3-70 end
@@ -729,17 +736,11 @@ Partial Public Class C_BasicInfo
                 'CS1-065 20201014 start
                 '項目3.0 20190130 To Be No.No.150 start
                 'CS1-065 20201021 start
-                ' 統合情報のバージョンがシステムのバージョンより大きい場合
-                If funcVerChk(drProduct.統合バージョン, strVer) = 1 Then
-                    'CE00042
-                    Call P_FuncMsgDisp(C_MSGID_CE00042, 0, "")
-                    ' The row is already filled and its file copied when this check runs, so
-                    ' CE00042 leaves them in place. Here CW00033 is added for any -1 result,
-                    ' without the import-status test used in subMemOpenNewSchemeClick.
-                    ' intProductLastRowIndex + 2 is the 1-based number of the appended row: with
-                    ' the last data at index 4, row 5 is filled and reported as row 6.
-                    Exit Sub
-                ElseIf funcVerChk(drProduct.統合バージョン, strVer) = -1 Then
+                ' CW00033 is added for any -1 result, without the import-status test used in
+                ' subMemOpenNewSchemeClick. intProductLastRowIndex + 2 is the 1-based number of
+                ' the appended row: with the last data at index 4, row 5 is filled and reported
+                ' as row 6.
+                If funcVerChk(drProduct.統合バージョン, strVer) = -1 Then
                     'CW00033
                     Call P_SubSetMsg(C_MSGID_CW00033, strFormName, (intProductLastRowIndex + 2).ToString, BasicSpread_Sheet.ColumnHeader.Cells(0, 14).Value, dtError)
                     '項目3.0 20190709 To Be No.No.SCM3-181 start

@@ -73,6 +73,8 @@ Public Class MainFileJobsTests
         Dim frm = Fresh(1)
         Dim dir = NewDir()
         Dim pack = Zip(Path.Combine(dir, "add.shci"), Chem(dir, "P-A", "2"), Chem(dir, "P-B", "2"))
+        Dim newer = Path.Combine(dir, "newer.xml")
+        File.WriteAllText(newer, ChemXml("P-N", "2").Replace("@1.00.00""", "@9.00.00"""))
         OnUi(Sub()
                  FileAnswers.Enqueue(Chem(dir, "K-1", "2"))
                  Click(frm, "mem_OpenNewScheme")
@@ -85,7 +87,12 @@ Public Class MainFileJobsTests
                  For i = 0 To 3
                      Assert.Contains("identifier=""" & Cell(frm, i, 4) & """", File.ReadAllText(Cell(frm, i, 15)))
                  Next
+                 ' A file of a newer integrated version is refused before it fills the next row.
+                 FileAnswers.Enqueue(newer)
+                 Click(frm, "mem_AddNewScheme")
+                 Assert.Equal("", Cell(frm, 4, 4))
              End Sub)
+        Assert.True(Saw("CE00042"))
 
         Fresh(100)
         OnUi(Sub()
