@@ -536,7 +536,7 @@ Partial Public Class CommonXMLFileIAA
 
             '製品単位の含有判定
             drFind2 = struAreaInfo.Select("規制含有判定 = 'Y'")
-            If drFind2.Length > 1 Then
+            If drFind2.Length > 0 Then
                 drProduct.含有判定 = "Y"
             Else
                 drFind2 = struAreaInfo.Select("規制含有判定 = 'N'")
@@ -575,7 +575,7 @@ Partial Public Class CommonXMLFileIAA
 
                 drFind2 = dtbFormAreaInfo.Select("規制含有判定 = 'Y'")
 
-                If drFind2.Length > 1 Then
+                If drFind2.Length > 0 Then
                     drProduct.含有判定 = "Y"
                 Else
                     drFind2 = dtbFormAreaInfo.Select("規制含有判定 = 'N'")
