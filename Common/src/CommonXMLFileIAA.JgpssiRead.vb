@@ -645,6 +645,9 @@ Partial Public Class CommonXMLFileIAA
             strMsg = "AE10007"
             Return False
         Finally
+            If dbhAcc IsNot Nothing Then
+                dbhAcc.subCloseDB()
+            End If
 
             CommonLog.Loggers.Out.Info("funcblnJGPSSIGetDetail(List(Of String()),struClientInfo,struPublisherInfo,DataTable,DataTable,String) end Return =" & blndo)
 

@@ -13,6 +13,7 @@ Partial Public Class CommonXMLFileIAA
         ' the file back to the same path. Returns True on success. On failure it returns False and
         ' sets strErrMsg to AE00198.
         CommonLog.Loggers.Out.Info("funcblnSetRegulationInfo(String,DataTable,String) start")
+        Dim sqlhet As SQLiteDBHelper = Nothing
 
         Try
 
@@ -41,7 +42,6 @@ Partial Public Class CommonXMLFileIAA
 
             Dim strVarSubstanceGroupReportableApplicationRegulationVer As String = String.Empty
             Dim strRegNo As String = String.Empty
-            Dim sqlhet As SQLiteDBHelper = Nothing
 
             Dim dtbCopyDataTable As New CommonDataSet.RegulationDataTableDataTable()
             Dim dtbMergeTable As New DataTable
@@ -771,6 +771,9 @@ Partial Public Class CommonXMLFileIAA
             Return False
 
         Finally
+            If sqlhet IsNot Nothing Then
+                sqlhet.subCloseDB()
+            End If
 
             CommonLog.Loggers.Out.Info(
                            "funcblnSetRegulationInfo(String,DataTable,String) end " &

@@ -456,6 +456,9 @@ Partial Public Class CommonXMLFileIAA
             strMsg = "AE00198"
             Return False
         Finally
+            If sqlHelper IsNot Nothing Then
+                sqlHelper.subCloseDB()
+            End If
             CommonLog.Loggers.Out.Info("funcblnSetQueryListInfo(XmlTextWriter,struPublisherInfo,struConfirmerInfo,struClientInfo,DataRow,String) end Return =" & blnReturn)
         End Try
 
